@@ -1,0 +1,56 @@
+Partial Class frmWARPYH
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents qmbEmplrPaidOASDIOther As QSSSystem.GUI.Controls.QSSMoneyTextBoxControl
+    Friend WithEvents qmbUSER5Other As QSSSystem.GUI.Controls.QSSMoneyTextBoxControl
+    Friend WithEvents qmbUSER4Other As QSSSystem.GUI.Controls.QSSMoneyTextBoxControl
+    Friend WithEvents qmbUSER3Other As QSSSystem.GUI.Controls.QSSMoneyTextBoxControl
+    Friend WithEvents qmbUSER2Other As QSSSystem.GUI.Controls.QSSMoneyTextBoxControl
+    Friend WithEvents qmbUSER1Other As QSSSystem.GUI.Controls.QSSMoneyTextBoxControl
+    Friend WithEvents qmbDeferredCompOther As QSSSystem.GUI.Controls.QSSMoneyTextBoxControl
+    Friend WithEvents qmbEmplrPaidPERSOther As QSSSystem.GUI.Controls.QSSMoneyTextBoxControl
+    Friend WithEvents qmbEmplrPaidSTRSOther As QSSSystem.GUI.Controls.QSSMoneyTextBoxControl
+    Friend WithEvents qmbCARAllowanceOther As QSSSystem.GUI.Controls.QSSMoneyTextBoxControl
+    Friend WithEvents qlRFU1 As QSSSystem.GUI.Controls.QSSLabel
+    Friend WithEvents qlRFU3 As QSSSystem.GUI.Controls.QSSLabel
+    Friend WithEvents QssLabel64 As QSSSystem.GUI.Controls.QSSLabel
+    Friend WithEvents qlRFU2 As QSSSystem.GUI.Controls.QSSLabel
+    Friend WithEvents QssLabel61 As QSSSystem.GUI.Controls.QSSLabel
+    Friend WithEvents qlUSER2 As QSSSystem.GUI.Controls.QSSLabel
+    Friend WithEvents qlUSER1 As QSSSystem.GUI.Controls.QSSLabel
+    Friend WithEvents QssLabel56 As QSSSystem.GUI.Controls.QSSLabel
+    Friend WithEvents qlUSER5 As QSSSystem.GUI.Controls.QSSLabel
+    Friend WithEvents qlUSER4 As QSSSystem.GUI.Controls.QSSLabel
+    Friend WithEvents qlUSER3 As QSSSystem.GUI.Controls.QSSLabel
+    Friend WithEvents qlEmplrPaidPERS As QSSSystem.GUI.Controls.QSSLabel
+    Friend WithEvents qlEmplrPaidSTRS As QSSSystem.GUI.Controls.QSSLabel
+    Friend WithEvents QssLabel22 As QSSSystem.GUI.Controls.QSSLabel
+    Friend WithEvents qmbExtGrossTotal As QSSSystem.GUI.Controls.QSSMoneyTextBoxControl
+    Friend WithEvents QssLabel52 As QSSSystem.GUI.Controls.QSSLabel
+    Friend WithEvents tsbClearSelectedTab As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsmClearSelectedTab As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cboPayLocation As QSSSystem.GUI.Controls.QSSComboBox
+    Friend WithEvents qtbRptYr As QSSSystem.GUI.Controls.QSSTextBox
+    Friend WithEvents qtbCC As QSSSystem.GUI.Controls.QSSTextBox
+    Friend WithEvents qtbPC As QSSSystem.GUI.Controls.QSSTextBox
+    Friend WithEvents qtbAC As QSSSystem.GUI.Controls.QSSTextBox
+    Friend WithEvents qcbPSch As QSSSystem.GUI.Controls.QSSComboBox
+    Friend WithEvents qcbSUI As QSSSystem.GUI.Controls.QSSComboBox
+    Friend WithEvents qcbStDed As QSSSystem.GUI.Controls.QSSComboBox
+    Friend WithEvents qcbPayType As QSSSystem.GUI.Controls.QSSComboBox
+    Friend WithEvents qmbUnits As QSSSystem.GUI.Controls.QSSMoneyTextBoxControl
+    Friend WithEvents qmbRate As QSSSystem.GUI.Controls.QSSMoneyTextBoxControl
+    Friend WithEvents qlPSch As QSSSystem.GUI.Controls.QSSLabel
+    Friend WithEvents qlSUI As QSSSystem.GUI.Controls.QSSLabel
+    Friend WithEvents qlStDed As QSSSystem.GUI.Controls.QSSLabel
+    Friend WithEvents qlPayType As QSSSystem.GUI.Controls.QSSLabel
+    Friend WithEvents QssLabel57 As QSSSystem.GUI.Controls.QSSLabel
+    Friend WithEvents QssLabel70 As QSSSystem.GUI.Controls.QSSLabel
+    Friend WithEvents QssLabel69 As QSSSystem.GUI.Controls.QSSLabel
+    Friend WithEvents QssLabel68 As QSSSystem.GUI.Controls.QSSLabel
+    Friend WithEvents QssLabel67 As QSSSystem.GUI.Controls.QSSLabel
+    Friend WithEvents QssLabel53 As QSSSystem.GUI.Controls.QSSLabel
+    Friend WithEvents qacFinancialAccounts As QSSSystem.GUI.Controls.QSSAccountClass
+    Friend WithEvents btnRemoveEntry As System.Windows.Forms.Button
+    Friend WithEvents btnAddEntry As System.Windows.Forms.Button
+End Class

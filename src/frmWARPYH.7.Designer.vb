@@ -1,0 +1,51 @@
+Partial Class frmWARPYH
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents pnlUpper As TELTANORSystem.GUI.Controls.TELTANORPanel
+    Friend WithEvents txtWarrantNo As TELTANORSystem.GUI.Controls.TELTANORTextBox
+    Friend WithEvents Label3 As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents tsMain As System.Windows.Forms.ToolStrip
+    Friend WithEvents tsbPrintScreen As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents msMain As System.Windows.Forms.MenuStrip
+    Friend WithEvents tsmFile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmShowStatus As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsmExit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmOptions As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmPrintScreen As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Label5 As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents Label6 As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents qacAccount As TELTANORSystem.GUI.Controls.TELTANORAccountClass
+    Friend WithEvents tsbGridOutput As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbExit As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsmGridOutput As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Label10 As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents txtReason As TELTANORSystem.GUI.Controls.TELTANORTextBox
+    Friend WithEvents Label11 As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents tsbAdd As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsmAdd As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmbDistrict As TELTANORSystem.GUI.Controls.TELTANORComboBox
+    Friend WithEvents Label13 As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents qlDistrictName As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents qdpDatePaid As TELTANORSystem.GUI.Controls.TELTANORDateTimePicker
+    Friend WithEvents tsbSaveAndReturn As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbSaveAndStay As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsbClear As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsmSaveAndReturn As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmSaveAndStay As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsmClear As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsbClearAccounts As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbRemoveSelectedAccountRow As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsmClearAccounts As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmRemoveSelectedAccountRow As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsbAddAccountRow As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsmAddAccountRow As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+End Class

@@ -1,0 +1,62 @@
+Partial Class frmWARPYH
+    Inherits System.Windows.Forms.Form
+    Implements IDataForm
+
+    Friend WithEvents tsmRecalculate As ToolStripMenuItem
+    Friend WithEvents qdpPeriodEnd As TELTANORSystem.GUI.Controls.TELTANORDateTimePicker
+    Friend WithEvents txtEffYr As TELTANORSystem.GUI.Controls.TELTANORTextBox
+    Friend WithEvents Label16 As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents Label18 As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents txtEffQtr As TELTANORSystem.GUI.Controls.TELTANORTextBox
+    Friend WithEvents Label17 As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents tpRetirementInformation As System.Windows.Forms.TabPage
+    Friend WithEvents tpFinancialAccounts As System.Windows.Forms.TabPage
+    Friend WithEvents tpVoluntaryDeductions As System.Windows.Forms.TabPage
+    Friend WithEvents tpPayAmounts As System.Windows.Forms.TabPage
+    Friend WithEvents qgFinancialAccounts As TELTANORSystem.GUI.Controls.TELTANORGridNET
+    Friend WithEvents Label24 As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents Label22 As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents qdpSTRSServicePeriodBegin As TELTANORSystem.GUI.Controls.TELTANORDateTimePicker
+    Friend WithEvents txtDefaultReportingMonth As TELTANORSystem.GUI.Controls.TELTANORTextBox
+    Friend WithEvents txtDefaultReportingYear As TELTANORSystem.GUI.Controls.TELTANORTextBox
+    Friend WithEvents qdpSTRSServicePeriodEnd As TELTANORSystem.GUI.Controls.TELTANORDateTimePicker
+    Friend WithEvents Label26 As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents Label25 As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents Label27 As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents qtbPERSServicePeriod As TELTANORSystem.GUI.Controls.TELTANORTextBox
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents qmbERTotal As TELTANORSystem.GUI.Controls.TELTANORMoneyTextBoxControl
+    Friend WithEvents qmbEETotal As TELTANORSystem.GUI.Controls.TELTANORMoneyTextBoxControl
+    Friend WithEvents qmbER1 As TELTANORSystem.GUI.Controls.TELTANORMoneyTextBoxControl
+    Friend WithEvents qmbEE1 As TELTANORSystem.GUI.Controls.TELTANORMoneyTextBoxControl
+    Friend WithEvents Label23 As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents Label8 As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents Label7 As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents Label4 As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents Label1 As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents qlEmpName As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents qlSTRSGross As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents qlPERS_TS As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents TeltanorLabel9 As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents TeltanorLabel20 As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents TeltanorLabel17 As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents qlSTRS_TS As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents TeltanorLabel8 As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents qlPERSGross As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents TeltanorLabel16 As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents TeltanorLabel11 As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents TeltanorLabel7 As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents TeltanorLabel15 As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents TeltanorLabel10 As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents TeltanorLabel6 As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents TeltanorLabel19 As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents TeltanorLabel14 As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents TeltanorLabel3 As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents TeltanorLabel5 As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents TeltanorLabel4 As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents TeltanorLabel2 As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents TeltanorLabel1 As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents qlSep1 As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents qmbPERSGross As TELTANORSystem.GUI.Controls.TELTANORMoneyTextBoxControl
+End Class
