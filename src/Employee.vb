@@ -1196,7 +1196,7 @@ Partial Public Class Employee
                                     Dim defSize As Integer = PERPAY.D_EMP_NAME_HIST.GetSize(_MySocketProxy.ServerDataType)
                                     Dim tmpList As String()
                                     'Spltit the records form a chunck to a list of records based on type
-                                    tmpList = SplitRecords(records, 163)
+                                    tmpList = modGlobal.SplitRecords(records, 163)
                                     'Allocate memory to return records
                                     ReDim _DEmpNameHist(UBound(tmpList))
                                     Dim i As Integer = 0
@@ -1464,7 +1464,7 @@ Partial Public Class Employee
         End If
         'Redim the records
         Dim tmpList As String()
-        tmpList = SplitRecords(strRecords, EMPLOYEE_LIST.BUFFERSIZE)
+        tmpList = modGlobal.SplitRecords(strRecords, EMPLOYEE_LIST.BUFFERSIZE)
         Application.DoEvents()
         ReDim _GetEmployeeListResult(0)
 
@@ -1535,7 +1535,7 @@ Partial Public Class Employee
         End If
         'Redim the records
         Dim tmpList As String()
-        tmpList = SplitRecords(strRecords, EMP_BUFFER_LENGTH)
+        tmpList = modGlobal.SplitRecords(strRecords, EMP_BUFFER_LENGTH)
         Application.DoEvents()
         ReDim _GetEmployeesInListResults(0)
 
@@ -1573,7 +1573,7 @@ Partial Public Class Employee
         'Split the records base on preset size for Send HRMEM"
 
         Dim tmpList As String()
-        tmpList = SplitRecords(records, EMP_BUFFER_LENGTH)
+        tmpList = modGlobal.SplitRecords(records, EMP_BUFFER_LENGTH)
         'Redim the records
         Application.DoEvents()
         _mainForm.DisplayStatus(CStr((UBound(tmpList) + 1)) + " records received. Starting processing..")

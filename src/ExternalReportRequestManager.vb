@@ -69,7 +69,7 @@ Public Class ExternalReportRequestManager
 
             ' Application.Run blocks until the report form closes, so True is returned only after
             ' that.
-            Application.Run(theReportForm)
+            Application.Run(CType(theReportForm, Form))
             Return True
 
         End If

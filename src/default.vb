@@ -1,6 +1,6 @@
-Imports QSSSystem
-Imports QSSSystem.QSSNetBase.QSSSocketProxy
-Imports QSSSystem.ConstantsAndStructures.QSSDataStructures
+Imports TELTANORSystem
+Imports TELTANORSystem.TELTANORNetBase.TELTANORSocketProxy
+Imports TELTANORSystem.ConstantsAndStructures.TELTANORDataStructures
 Public Class ReportLauncher
   ' class for handling report launching (call back driven sequence of interactions with the server to settle job) 
   ' -----------------------------------------------
@@ -82,7 +82,7 @@ Public Class ReportLauncher
   '
   Private Shared _requestReportResult As ReportRequestResponse
   Private Shared _IsProcessing As Boolean = False
-  Public Shared Function RequestReport(ByRef SearchSocket As QSSSystem.QSSNetBase.QSSSocketProxy, ByVal Spec As IReportRequestParms, ByVal cmd As String, ByVal opt As String, ByVal status As String) As ReportRequestResponse
+  Public Shared Function RequestReport(ByRef SearchSocket As TELTANORSystem.TELTANORNetBase.TELTANORSocketProxy, ByVal Spec As IReportRequestParms, ByVal cmd As String, ByVal opt As String, ByVal status As String) As ReportRequestResponse
     ' interactive sequence to send report to server, recover job number and continue until job script is generated 
     ' this is  a call back driven request. as a result, we are waiting for the call back to call our routine (which waits for the server response to come back)
     '---------------------------------
@@ -273,18 +273,18 @@ Public NotInheritable Class SystemSecurityManager
     ' A Nothing array resolves nothing and leaves no flags set.
     If linkNodes Is Nothing Then Exit Sub ' make sure we send this tree to get resolved 
     ' system security at the module level 
-    QSSNetBase.QSSXDSProxy.SecurityRetrieveForModule("QFINANCE", "WARRANTS", False, True)
+    TELTANORNetBase.QSSXDSProxy.SecurityRetrieveForModule("QFINANCE", "WARRANTS", False, True)
     ' Modules and tasks take their enabled and access flags from the security cache filled above.
     ' Every other node is enabled and read-only.
     For Each ln As LinkNode In linkNodes
       If ln.IsModule() Then
-        Dim mEnbl As String = QSSNetBase.QSSXDSProxy.SecurityRetrieveEnabledFlag("QFINANCE", "WARRANTS", Trim(ln.ModuleOrTaskName))
-        Dim mAcc As String = QSSNetBase.QSSXDSProxy.SecurityRetrieveAccessFlag("QFINANCE", "WARRANTS", Trim(ln.ModuleOrTaskName))
+        Dim mEnbl As String = TELTANORNetBase.QSSXDSProxy.SecurityRetrieveEnabledFlag("QFINANCE", "WARRANTS", Trim(ln.ModuleOrTaskName))
+        Dim mAcc As String = TELTANORNetBase.QSSXDSProxy.SecurityRetrieveAccessFlag("QFINANCE", "WARRANTS", Trim(ln.ModuleOrTaskName))
         ln.Enabled = HPYesNoToBoolean(mEnbl, True)
         ln.Writable = HPYesNoToBoolean(mAcc, True)
       ElseIf ln.IsTask() Then
-        Dim enbl As String = QSSNetBase.QSSXDSProxy.SecurityRetrieveEnabledFlag("QFINANCE", "WARRANTS", Trim(ln.ModuleOrTaskName))
-        Dim acc As String = QSSNetBase.QSSXDSProxy.SecurityRetrieveAccessFlag("QFINANCE", "WARRANTS", Trim(ln.ModuleOrTaskName))
+        Dim enbl As String = TELTANORNetBase.QSSXDSProxy.SecurityRetrieveEnabledFlag("QFINANCE", "WARRANTS", Trim(ln.ModuleOrTaskName))
+        Dim acc As String = TELTANORNetBase.QSSXDSProxy.SecurityRetrieveAccessFlag("QFINANCE", "WARRANTS", Trim(ln.ModuleOrTaskName))
         ln.Enabled = HPYesNoToBoolean(enbl, True)
         ln.Writable = HPYesNoToBoolean(acc, True)
       Else
@@ -299,13 +299,13 @@ Public NotInheritable Class SystemSecurityManager
     ' to the server for system security information 
     ' after this call, all subsequent request for security are serviced from the local cache 
     If __GlobalSecFlagResolved = False Then
-      QSSNetBase.QSSXDSProxy.SecurityRequestForModule("QFINANCE", "WARRANTS")
+      TELTANORNetBase.QSSXDSProxy.SecurityRequestForModule("QFINANCE", "WARRANTS")
       ' now make sure all system information has arrived for module and store it in cache by calling 
-      QSSNetBase.QSSXDSProxy.SecurityRetrieveForModule("QFINANCE", "WARRANTS", False, True)
-      __GlobalSecurityFlag = QSSNetBase.QSSXDSProxy.SecurityRetrieveAccessFlag("QFINANCE", "WARRANTS", "W", True) ' set current setting 
+      TELTANORNetBase.QSSXDSProxy.SecurityRetrieveForModule("QFINANCE", "WARRANTS", False, True)
+      __GlobalSecurityFlag = TELTANORNetBase.QSSXDSProxy.SecurityRetrieveAccessFlag("QFINANCE", "WARRANTS", "W", True) ' set current setting 
       ' Normalizes the flag to "R" or "W". For example, "X" becomes "W", and any value becomes "R"
       ' when GlobalWriteAccess is False.
-      If QSSNetBase.QSSGlobal.GlobalWriteAccess = False Then __GlobalSecurityFlag = "R"
+      If TELTANORNetBase.TELTANORGlobal.GlobalWriteAccess = False Then __GlobalSecurityFlag = "R"
       If __GlobalSecurityFlag <> "R" Then __GlobalSecurityFlag = "W"
       __GlobalSecFlagResolved = True
     End If
@@ -324,7 +324,7 @@ Public NotInheritable Class SystemSecurityManager
     ' decides whether the application can be used in update mode 
     If (Not IsInitialized) Then Return False
     ' in case this is denied by the system 
-    Return QSSNetBase.QSSGlobal.GlobalWriteAccess AndAlso (__GlobalSecurityFlag = "W")
+    Return TELTANORNetBase.TELTANORGlobal.GlobalWriteAccess AndAlso (__GlobalSecurityFlag = "W")
   End Function
 
 End Class

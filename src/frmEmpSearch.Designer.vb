@@ -53,7 +53,7 @@ Partial Class frmEmpSearch
         Me.mnuHelp = New System.Windows.Forms.ToolStripMenuItem()
         Me.tsmAbout = New System.Windows.Forms.ToolStripMenuItem()
         Me.grpResults = New System.Windows.Forms.GroupBox()
-        Me.grdResults = New QSSSystem.GUI.Controls.QSSGridNET()
+        Me.grdResults = New TELTANORSystem.GUI.Controls.TELTANORGridNET()
         Me.DataGridViewTextBoxColumn1 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.colHistoryName = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.colPreferredName = New System.Windows.Forms.DataGridViewTextBoxColumn()
@@ -69,9 +69,9 @@ Partial Class frmEmpSearch
         Me.colWorkPhone = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.grpSelectEmployee = New System.Windows.Forms.GroupBox()
         Me.GroupBox4 = New System.Windows.Forms.GroupBox()
-        Me.cmbRecentlyViewed1 = New QSSSystem.GUI.Controls.QSSComboBox()
+        Me.cmbRecentlyViewed1 = New TELTANORSystem.GUI.Controls.TELTANORComboBox()
         Me.Label1 = New System.Windows.Forms.Label()
-        Me.cboDistricts = New QSSSystem.GUI.Controls.QSSComboBox()
+        Me.cboDistricts = New TELTANORSystem.GUI.Controls.TELTANORComboBox()
         Me.lblExtRefCaption = New System.Windows.Forms.Label()
         Me.lblSSNCaption = New System.Windows.Forms.Label()
         Me.chkTerminated = New System.Windows.Forms.CheckBox()
@@ -79,7 +79,7 @@ Partial Class frmEmpSearch
         Me.tpSSN = New System.Windows.Forms.TabPage()
         Me.mskSSN = New System.Windows.Forms.MaskedTextBox()
         Me.tpExtRef = New System.Windows.Forms.TabPage()
-        Me.txtExtRef = New QSSSystem.GUI.Controls.QSSTextBox()
+        Me.txtExtRef = New TELTANORSystem.GUI.Controls.TELTANORTextBox()
         Me.tpName = New System.Windows.Forms.TabPage()
         Me.txtName = New System.Windows.Forms.TextBox()
         Me.tsMain = New System.Windows.Forms.ToolStrip()
@@ -330,7 +330,7 @@ Partial Class frmEmpSearch
         Me.grdResults.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle14
         Me.grdResults.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.grdResults.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.DataGridViewTextBoxColumn1, Me.colHistoryName, Me.colPreferredName, Me.colDistrict, Me.DataGridViewTextBoxColumn2, Me.colG, Me.colTY, Me.colSite, Me.colBU, Me.colRC, Me.colLG, Me.colTerminated, Me.colWorkPhone})
-        Me.grdResults.ColumnType = QSSSystem.GUI.Controls.QSSGridNET.GridColumnType.SimpleGrid
+        Me.grdResults.ColumnType = TELTANORSystem.GUI.Controls.TELTANORGridNET.GridColumnType.SimpleGrid
         DataGridViewCellStyle15.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle15.BackColor = System.Drawing.SystemColors.Window
         DataGridViewCellStyle15.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -493,7 +493,7 @@ Partial Class frmEmpSearch
         Me.cmbRecentlyViewed1.AssociateLabelAutoSize = False
         Me.cmbRecentlyViewed1.AssociateLabelHighlightOnFocus = False
         Me.cmbRecentlyViewed1.AssociateLabelPadding = 0
-        Me.cmbRecentlyViewed1.AssociateLabelPosition = QSSSystem.ConstantsAndStructures.QSSEnumerations.QSSCaptionlabelPosition.DefaultPosition
+        Me.cmbRecentlyViewed1.AssociateLabelPosition = TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORCaptionlabelPosition.DefaultPosition
         Me.cmbRecentlyViewed1.AssociateLabelText = Nothing
         Me.cmbRecentlyViewed1.BackColor = System.Drawing.Color.White
         Me.cmbRecentlyViewed1.BackColorOnUnEditable = System.Drawing.Color.LemonChiffon
@@ -501,7 +501,7 @@ Partial Class frmEmpSearch
         Me.cmbRecentlyViewed1.Editable = True
         Me.cmbRecentlyViewed1.FormattingEnabled = True
         Me.cmbRecentlyViewed1.GrowOnGotFocus = False
-        Me.cmbRecentlyViewed1.GrowToFit = QSSSystem.ConstantsAndStructures.QSSEnumerations.QSSControlGrowToFitSpecs.None
+        Me.cmbRecentlyViewed1.GrowToFit = TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORControlGrowToFitSpecs.None
         Me.cmbRecentlyViewed1.HasAssociateLabel = False
         Me.cmbRecentlyViewed1.IsMasterFile = False
         Me.cmbRecentlyViewed1.Location = New System.Drawing.Point(6, 17)
@@ -524,7 +524,7 @@ Partial Class frmEmpSearch
         Me.cboDistricts.AssociateLabelAutoSize = False
         Me.cboDistricts.AssociateLabelHighlightOnFocus = False
         Me.cboDistricts.AssociateLabelPadding = 0
-        Me.cboDistricts.AssociateLabelPosition = QSSSystem.ConstantsAndStructures.QSSEnumerations.QSSCaptionlabelPosition.DefaultPosition
+        Me.cboDistricts.AssociateLabelPosition = TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORCaptionlabelPosition.DefaultPosition
         Me.cboDistricts.AssociateLabelText = Nothing
         Me.cboDistricts.AutoCompleteMode = System.Windows.Forms.AutoCompleteMode.SuggestAppend
         Me.cboDistricts.AutoCompleteSource = System.Windows.Forms.AutoCompleteSource.ListItems
@@ -533,7 +533,7 @@ Partial Class frmEmpSearch
         Me.cboDistricts.Editable = True
         Me.cboDistricts.FormattingEnabled = True
         Me.cboDistricts.GrowOnGotFocus = False
-        Me.cboDistricts.GrowToFit = QSSSystem.ConstantsAndStructures.QSSEnumerations.QSSControlGrowToFitSpecs.None
+        Me.cboDistricts.GrowToFit = TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORControlGrowToFitSpecs.None
         Me.cboDistricts.HasAssociateLabel = False
         Me.cboDistricts.IsMasterFile = False
         Me.cboDistricts.Items.AddRange(New Object() {"80"})
@@ -619,13 +619,13 @@ Partial Class frmEmpSearch
         Me.txtExtRef.AssociateLabelAutoSize = False
         Me.txtExtRef.AssociateLabelHighlightOnFocus = False
         Me.txtExtRef.AssociateLabelPadding = 0
-        Me.txtExtRef.AssociateLabelPosition = QSSSystem.ConstantsAndStructures.QSSEnumerations.QSSCaptionlabelPosition.DefaultPosition
+        Me.txtExtRef.AssociateLabelPosition = TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORCaptionlabelPosition.DefaultPosition
         Me.txtExtRef.AssociateLabelText = Nothing
         Me.txtExtRef.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.txtExtRef.BackColorOnFocus = System.Drawing.Color.FromArgb(CType(CType(240, Byte), Integer), CType(CType(248, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.txtExtRef.BackColorOnUnEditable = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(250, Byte), Integer), CType(CType(205, Byte), Integer))
         Me.txtExtRef.ChangeBackColorOnFocus = True
-        Me.txtExtRef.ContentSpec = QSSSystem.ConstantsAndStructures.QSSEnumerations.QSSTextSpec.Number
+        Me.txtExtRef.ContentSpec = TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORTextSpec.Number
         Me.txtExtRef.Editable = True
         Me.txtExtRef.EnforceLowerCase = False
         Me.txtExtRef.EnforceNormalCase = False
@@ -869,7 +869,7 @@ Partial Class frmEmpSearch
     Friend WithEvents mnuHelp As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tsmAbout As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents grpResults As System.Windows.Forms.GroupBox
-    Friend WithEvents grdResults As QSSSystem.GUI.Controls.QSSGridNET
+    Friend WithEvents grdResults As TELTANORSystem.GUI.Controls.TELTANORGridNET
     Friend WithEvents DataGridViewTextBoxColumn1 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents colHistoryName As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents colPreferredName As System.Windows.Forms.DataGridViewTextBoxColumn
@@ -885,9 +885,9 @@ Partial Class frmEmpSearch
     Friend WithEvents colWorkPhone As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents grpSelectEmployee As System.Windows.Forms.GroupBox
     Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
-    Friend WithEvents cmbRecentlyViewed1 As QSSSystem.GUI.Controls.QSSComboBox
+    Friend WithEvents cmbRecentlyViewed1 As TELTANORSystem.GUI.Controls.TELTANORComboBox
     Friend WithEvents Label1 As System.Windows.Forms.Label
-    Friend WithEvents cboDistricts As QSSSystem.GUI.Controls.QSSComboBox
+    Friend WithEvents cboDistricts As TELTANORSystem.GUI.Controls.TELTANORComboBox
     Friend WithEvents lblExtRefCaption As System.Windows.Forms.Label
     Friend WithEvents lblSSNCaption As System.Windows.Forms.Label
     Friend WithEvents chkTerminated As System.Windows.Forms.CheckBox
@@ -895,7 +895,7 @@ Partial Class frmEmpSearch
     Friend WithEvents tpSSN As System.Windows.Forms.TabPage
     Friend WithEvents mskSSN As System.Windows.Forms.MaskedTextBox
     Friend WithEvents tpExtRef As System.Windows.Forms.TabPage
-    Friend WithEvents txtExtRef As QSSSystem.GUI.Controls.QSSTextBox
+    Friend WithEvents txtExtRef As TELTANORSystem.GUI.Controls.TELTANORTextBox
     Friend WithEvents tpName As System.Windows.Forms.TabPage
     Friend WithEvents txtName As System.Windows.Forms.TextBox
     Friend WithEvents tsMain As System.Windows.Forms.ToolStrip

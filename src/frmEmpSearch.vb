@@ -1,4 +1,4 @@
-Imports QSSSystem.QSSNetBase
+Imports TELTANORSystem.TELTANORNetBase
 
 Public Class frmEmpSearch
 
@@ -23,7 +23,7 @@ Public Class frmEmpSearch
     Private _SelectedEmployee As Employee.EMP_DATA = New Employee.EMP_DATA
     Private _IsSearching As Boolean = False
     Private _FocusOnTxtName As Boolean
-    Private _SSManager As QSSStatusStripManager
+    Private _SSManager As TELTANORStatusStripManager
     Private tspStatus As System.Windows.Forms.ToolStripProgressBar
     Private _ignoreRecentlyViewedEmployeeComboSelection As Boolean
     Private _GridIndex As Integer = 0
@@ -97,7 +97,7 @@ Public Class frmEmpSearch
         Me.Close()
     End Sub
     Private Sub mnuShowStatus_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tsmShowStatus.Click
-        QSSGlobal.ShowStatus()
+        TELTANORGlobal.ShowStatus()
     End Sub
     Private Sub tsmSSN_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsmSearchBySSN.Click, tsmSSN.Click
         tabSearch.SelectTab(TAB_SSN)
@@ -211,7 +211,7 @@ Public Class frmEmpSearch
             If mskSSN.Text = Nothing Then
                 MsgBox("Please enter a search string", MsgBoxStyle.Critical, Nothing)
                 Try
-                    QSSGlobal.CloseProgress()
+                    TELTANORGlobal.CloseProgress()
                 Catch ex As Exception
                 End Try
 
@@ -222,13 +222,13 @@ Public Class frmEmpSearch
             End If
             Application.DoEvents()
             DisplayStatus("Invoking search by SSN")
-            QSSGlobal.ShowProgress(QSSGlobal.ApplicationFriendlyName, "Invoking search by SSN", 26, True, False, 0)
+            TELTANORGlobal.ShowProgress(TELTANORGlobal.ApplicationFriendlyName, "Invoking search by SSN", 26, True, False, 0)
             InvokeSearch(TAB_SSN)
         ElseIf tabSearch.SelectedIndex = TAB_NAME Then
             If txtName.Text = Nothing Then
                 MsgBox("Please enter a search string", MsgBoxStyle.Critical, Nothing)
                 Try
-                    QSSGlobal.CloseProgress()
+                    TELTANORGlobal.CloseProgress()
                 Catch ex As Exception
                 End Try
 
@@ -239,13 +239,13 @@ Public Class frmEmpSearch
             End If
             Application.DoEvents()
             DisplayStatus("Invoking search by Last Name")
-            QSSGlobal.ShowProgress(QSSGlobal.ApplicationFriendlyName, "Invoking search by Last Name", 26, True, False, 0)
+            TELTANORGlobal.ShowProgress(TELTANORGlobal.ApplicationFriendlyName, "Invoking search by Last Name", 26, True, False, 0)
             InvokeSearch(TAB_NAME)
         Else
             If txtExtRef.Text = Nothing Then
                 MsgBox("Please enter a search string", MsgBoxStyle.Critical, Nothing)
                 Try
-                    QSSGlobal.CloseProgress()
+                    TELTANORGlobal.CloseProgress()
                 Catch ex As Exception
 
                 End Try
@@ -256,7 +256,7 @@ Public Class frmEmpSearch
             End If
             Application.DoEvents()
             DisplayStatus("Invoking search by External Reference Number")
-            QSSGlobal.ShowProgress(QSSGlobal.ApplicationFriendlyName, "Invoking search by External Reference #", 26, True, False, 0)
+            TELTANORGlobal.ShowProgress(TELTANORGlobal.ApplicationFriendlyName, "Invoking search by External Reference #", 26, True, False, 0)
             InvokeSearch(TAB_EXTREF)
         End If
     End Sub
@@ -310,11 +310,11 @@ Public Class frmEmpSearch
             Catch ex As Exception
             End Try
         Catch ex As Exception
-            QSSExceptionManager.LogException(ex, True)
+            TELTANORExceptionManager.LogException(ex, True)
         End Try
     End Sub
     Private Function IsEmpInCombo(theEmployee As Employee, ByVal SelectIfFound As Boolean) As Boolean
-        For Each li As QSSSystem.GUI.Controls.SharedClasses.QSSListItem In cmbRecentlyViewed1.Items
+        For Each li As TELTANORSystem.GUI.Controls.SharedClasses.TELTANORListItem In cmbRecentlyViewed1.Items
             Dim RVEmp As Employee
             ' Only tags of exactly type Employee are compared. The blank row and the separator
             ' carry String.Empty tags.
@@ -349,7 +349,7 @@ Public Class frmEmpSearch
                     .SelectedIndex = 1
                 Else
                     'handle the case when the combo is not empty
-                    .Items.Insert(1, New QSSSystem.GUI.Controls.SharedClasses.QSSListItem _
+                    .Items.Insert(1, New TELTANORSystem.GUI.Controls.SharedClasses.TELTANORListItem _
                                       (Employee.getDisplayedName(theEmployee), theEmployee))
                     .SelectedIndex = 1
                 End If
@@ -367,8 +367,8 @@ Public Class frmEmpSearch
         End If
         Dim listItemEmp As Object = Nothing
         For ind = 0 To cmbRecentlyViewed1.Items.Count - 1
-            Dim li As QSSSystem.GUI.Controls.SharedClasses.QSSListItem
-            li = TryCast(cmbRecentlyViewed1.Items(ind), QSSSystem.GUI.Controls.SharedClasses.QSSListItem)
+            Dim li As TELTANORSystem.GUI.Controls.SharedClasses.TELTANORListItem
+            li = TryCast(cmbRecentlyViewed1.Items(ind), TELTANORSystem.GUI.Controls.SharedClasses.TELTANORListItem)
             If (li Is Nothing) Then Continue For
             listItemEmp = li.ListItemTag
             If listItemEmp IsNot Nothing AndAlso listItemEmp.GetType() Is GetType(Employee) Then
@@ -379,7 +379,7 @@ Public Class frmEmpSearch
                     ' is present. When the names differ, the stored entry and the manager's copy
                     ' also take the new name.
                     If Employee.getDisplayedName(theEmployee) = Employee.getDisplayedName(t) Then
-                        li = New QSSSystem.GUI.Controls.SharedClasses.QSSListItem(getListName(theEmployee), theEmployee)
+                        li = New TELTANORSystem.GUI.Controls.SharedClasses.TELTANORListItem(getListName(theEmployee), theEmployee)
                         cmbRecentlyViewed1.Items(ind) = li
                         cmbRecentlyViewed1.Refresh()
                         cmbRecentlyViewed1.SelectedIndex = ind
@@ -388,7 +388,7 @@ Public Class frmEmpSearch
                         t.FirstName = theEmployee.FirstName
                         t.MiddleName = theEmployee.MiddleName
                         t.LastName = theEmployee.LastName
-                        li = New QSSSystem.GUI.Controls.SharedClasses.QSSListItem(getListName(theEmployee), theEmployee)
+                        li = New TELTANORSystem.GUI.Controls.SharedClasses.TELTANORListItem(getListName(theEmployee), theEmployee)
                         cmbRecentlyViewed1.Items(ind) = li
                         cmbRecentlyViewed1.Refresh()
                         Me.RecentlyViewedEmployeesListMgr.ChangeEmployeeName(theEmployee)
@@ -495,7 +495,7 @@ Public Class frmEmpSearch
         If _Employees IsNot Nothing Then
 
             Application.DoEvents()
-            QSSGlobal.ShowProgress(QSSGlobal.ApplicationFriendlyName, "Received records. Preparing to display..", 86, True, False, 0)
+            TELTANORGlobal.ShowProgress(TELTANORGlobal.ApplicationFriendlyName, "Received records. Preparing to display..", 86, True, False, 0)
             EntryPoint._mainForm.DisplayStatus("Preparing SearchResults Panel..")
             Array.Sort(_Employees, New Employee.EmployeeSorterByName())
             ShowSearchResults(_Employees)
@@ -505,7 +505,7 @@ Public Class frmEmpSearch
             tsmSelectHighlighted.Enabled = True
         Else
             Try
-                QSSGlobal.CloseProgress()
+                TELTANORGlobal.CloseProgress()
             Catch ex As Exception
             End Try
 
@@ -521,7 +521,7 @@ Public Class frmEmpSearch
         Dim SearchSpec As New Employee.EMPLOYEE_SEARCH_SPEC
         If TabIndex = TAB_SSN Then
             SearchSpec.District = cboDistricts.SelectedItem.ToString
-            SearchSpec.FiscalYear = QSSClass.UserYear
+            SearchSpec.FiscalYear = TELTANORClass.UserYear
             SearchSpec.SearchCategory = Employee.EMP_SEARCH_CATEGORY.SearchBySSN
             SearchSpec.SearchCoverage = Employee.EMP_SEARCH_COVERAGE.Employees
             SearchSpec.SearchType = Employee.EMP_SEARCH_TYPE.Simple
@@ -530,7 +530,7 @@ Public Class frmEmpSearch
             SearchSpec.Value = PadSSN(mskSSN.Text)
         ElseIf TabIndex = TAB_EXTREF Then
             SearchSpec.District = cboDistricts.SelectedItem.ToString
-            SearchSpec.FiscalYear = QSSClass.UserYear
+            SearchSpec.FiscalYear = TELTANORClass.UserYear
             SearchSpec.SearchCategory = Employee.EMP_SEARCH_CATEGORY.SearchByExternalReference
             SearchSpec.SearchCoverage = Employee.EMP_SEARCH_COVERAGE.Employees
             SearchSpec.SearchType = Employee.EMP_SEARCH_TYPE.Simple
@@ -542,7 +542,7 @@ Public Class frmEmpSearch
             txtExtRef.Text = SearchSpec.Value
         Else
             SearchSpec.District = cboDistricts.SelectedItem.ToString
-            SearchSpec.FiscalYear = QSSClass.UserYear
+            SearchSpec.FiscalYear = TELTANORClass.UserYear
             SearchSpec.SearchCategory = Employee.EMP_SEARCH_CATEGORY.SearchByLastName
             SearchSpec.SearchCoverage = Employee.EMP_SEARCH_COVERAGE.Employees
             SearchSpec.SearchType = Employee.EMP_SEARCH_TYPE.Simple
@@ -564,7 +564,7 @@ Public Class frmEmpSearch
 
         If _Employees IsNot Nothing Then
             Application.DoEvents()
-            QSSGlobal.ShowProgress(QSSGlobal.ApplicationFriendlyName, "Received records. Preparing to display..", 86, True, False, 0)
+            TELTANORGlobal.ShowProgress(TELTANORGlobal.ApplicationFriendlyName, "Received records. Preparing to display..", 86, True, False, 0)
             EntryPoint._mainForm.DisplayStatus("Preparing SearchResults Panel..")
             ShowSearchResults(_Employees)
             grdResults(0, 0).OwningRow.Selected = True
@@ -573,7 +573,7 @@ Public Class frmEmpSearch
             tsmSelectHighlighted.Enabled = True
         Else
             Try
-                QSSGlobal.CloseProgress()
+                TELTANORGlobal.CloseProgress()
             Catch ex As Exception
             End Try
 
@@ -822,7 +822,7 @@ Public Class frmEmpSearch
         Dim sb As New System.Text.StringBuilder
         sb.Append(Employee.getDisplayedName(emp))
 
-        If emp.District <> QSSClass.UserDiNo Then
+        If emp.District <> TELTANORClass.UserDiNo Then
             sb.Append(Space(1))
             sb.Append("(")
             sb.Append(emp.District)
@@ -898,7 +898,7 @@ Public Class frmEmpSearch
         End With
         EntryPoint._mainForm.DisplayStatus("Search complete. " & (UBound(pE) + 1).ToString & " record(s) found.")
 
-        QSSGlobal.CloseProgress()
+        TELTANORGlobal.CloseProgress()
         _GridIndex = 0
         If pE IsNot Nothing Then
             ' With more than one result, the next GoToRow only moves the cursor and does not load
@@ -947,7 +947,7 @@ Public Class frmEmpSearch
         End If
 
         If Not String.IsNullOrEmpty(Trim(theEmpData.PName)) Then EmpName = EmpName & vbCrLf & " (" & Trim(theEmpData.PName) & ")"
-        If theEmpData.District <> QSSClass.UserDiNo Then
+        If theEmpData.District <> TELTANORClass.UserDiNo Then
             EmpName = EmpName & " " & "(" & theEmpData.District & ")"
         End If
 
@@ -1036,47 +1036,47 @@ Public Class frmEmpSearch
 #End Region
 #Region "Form Load"
     Private Sub SetupIcons()
-        Me.tsmReturn.Image = QSSGlobal.GetQSSIcon("icoGO2LEFTRETURN_24").ToBitmap
+        Me.tsmReturn.Image = TELTANORGlobal.GetTELTANORIcon("icoGO2LEFTRETURN_24").ToBitmap
         Me.tsbReturn.Image = Me.tsmReturn.Image
         Me.tsbReturn.ToolTipText = Me.tsmReturn.Text & " [" & Me.tsmReturn.ShortcutKeyDisplayString & "]"
 
-        Me.tsmSearch.Image = QSSGlobal.GetQSSIcon("icoQSSPERPAYQUERY24").ToBitmap
+        Me.tsmSearch.Image = TELTANORGlobal.GetTELTANORIcon("icoQSSPERPAYQUERY24").ToBitmap
         Me.tsbSearch.Image = Me.tsmSearch.Image
         Me.tsbSearch.ToolTipText = Me.tsmSearch.Text & " [" & Me.tsmSearch.ShortcutKeyDisplayString & "]"
-        Me.tsmSearchByExternalRef.Image = QSSGlobal.GetQSSIcon("icoPASTE24").ToBitmap
+        Me.tsmSearchByExternalRef.Image = TELTANORGlobal.GetTELTANORIcon("icoPASTE24").ToBitmap
         Me.tsmExtRef.Image = Me.tsmSearchByExternalRef.Image
         Me.tsmExtRef.ToolTipText = Me.tsmSearchByExternalRef.Text & " [" & Me.tsmSearchByExternalRef.ShortcutKeyDisplayString & "]"
-        Me.tsmSearchByName.Image = QSSGlobal.GetQSSIcon("icoFONT24").ToBitmap
+        Me.tsmSearchByName.Image = TELTANORGlobal.GetTELTANORIcon("icoFONT24").ToBitmap
         Me.tsmName.Image = Me.tsmSearchByName.Image
         Me.tsmName.ToolTipText = Me.tsmSearchByName.Text & " [" & Me.tsmSearchByName.ShortcutKeyDisplayString & "]"
-        Me.tsmSearchBySSN.Image = QSSGlobal.GetQSSIcon("icoCREATERAWNOGROUP24").ToBitmap
+        Me.tsmSearchBySSN.Image = TELTANORGlobal.GetTELTANORIcon("icoCREATERAWNOGROUP24").ToBitmap
         Me.tsmSSN.Image = Me.tsmSearchBySSN.Image
         Me.tsmSSN.ToolTipText = Me.tsmSearchBySSN.Text & " [" & Me.tsmSearchBySSN.ShortcutKeyDisplayString & "]"
 
-        Me.tsmShowStatus.Image = QSSGlobal.GetQSSIcon("icoQSSSTUDENTINFO24").ToBitmap
-        Me.mnuExit.Image = QSSGlobal.GetQSSIcon("icoEXITS24").ToBitmap
+        Me.tsmShowStatus.Image = TELTANORGlobal.GetTELTANORIcon("icoQSSSTUDENTINFO24").ToBitmap
+        Me.mnuExit.Image = TELTANORGlobal.GetTELTANORIcon("icoEXITS24").ToBitmap
         Me.tsbExit.Image = mnuExit.Image
         Me.tsbExit.ToolTipText = mnuExit.Text & " [" & Me.mnuExit.ShortcutKeyDisplayString & "]"
 
-        Me.tsmGridOutput.Image = QSSGlobal.GetQSSIcon("icoTABLE24").ToBitmap
+        Me.tsmGridOutput.Image = TELTANORGlobal.GetTELTANORIcon("icoTABLE24").ToBitmap
         Me.tsbGridOutput.Image = Me.tsmGridOutput.Image
         Me.tsbGridOutput.ToolTipText = Me.tsmGridOutput.Text & " [" & Me.tsmGridOutput.ShortcutKeyDisplayString & "]"
-        Me.tsmSelectHighlighted.Image = QSSGlobal.GetQSSIcon("icoQSSPERRPTSELECTOR24").ToBitmap
+        Me.tsmSelectHighlighted.Image = TELTANORGlobal.GetTELTANORIcon("icoQSSPERRPTSELECTOR24").ToBitmap
         Me.tsbSelect.Image = Me.tsmSelectHighlighted.Image
         Me.tsbSelect.ToolTipText = Me.tsmSelectHighlighted.Text & " [" & Me.tsmSelectHighlighted.ShortcutKeyDisplayString & "]"
-        Me.tsmPrintScreen.Image = QSSGlobal.GetQSSIcon("icoPRINTSCREEN24").ToBitmap
+        Me.tsmPrintScreen.Image = TELTANORGlobal.GetTELTANORIcon("icoPRINTSCREEN24").ToBitmap
         Me.tsbPrintScreen.Image = Me.tsmPrintScreen.Image
         Me.tsbPrintScreen.ToolTipText = Me.tsmPrintScreen.Text & " [" & Me.tsmPrintScreen.ShortcutKeyDisplayString & "]"
-        Me.tsmFirst.Image = QSSGlobal.GetQSSIcon("icoSTART24").ToBitmap
+        Me.tsmFirst.Image = TELTANORGlobal.GetTELTANORIcon("icoSTART24").ToBitmap
         Me.tsbFirst.Image = Me.tsmFirst.Image
         Me.tsbFirst.ToolTipText = Me.tsmFirst.Text & " [" & Me.tsmFirst.ShortcutKeyDisplayString & "]"
-        Me.tsmNext.Image = QSSGlobal.GetQSSIcon("icoNEXT24").ToBitmap
+        Me.tsmNext.Image = TELTANORGlobal.GetTELTANORIcon("icoNEXT24").ToBitmap
         Me.tsbNext.Image = Me.tsmNext.Image
         Me.tsbNext.ToolTipText = Me.tsmNext.Text & " [" & Me.tsmNext.ShortcutKeyDisplayString & "]"
-        Me.tsmPrevious.Image = QSSGlobal.GetQSSIcon("icoPREVIOUS24").ToBitmap
+        Me.tsmPrevious.Image = TELTANORGlobal.GetTELTANORIcon("icoPREVIOUS24").ToBitmap
         Me.tsbPrevious.Image = Me.tsmPrevious.Image
         Me.tsbPrevious.ToolTipText = Me.tsmPrevious.Text & " [" & Me.tsmPrevious.ShortcutKeyDisplayString & "]"
-        Me.tsmLast.Image = QSSGlobal.GetQSSIcon("icoLAST24").ToBitmap
+        Me.tsmLast.Image = TELTANORGlobal.GetTELTANORIcon("icoLAST24").ToBitmap
         Me.tsbLast.Image = Me.tsmLast.Image
         Me.tsbLast.ToolTipText = Me.tsmLast.Text & " [" & Me.tsmLast.ShortcutKeyDisplayString & "]"
     End Sub
@@ -1207,7 +1207,7 @@ Public Class frmEmpSearch
 #End Region
 
     Private Sub cmbRecentlyViewed1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbRecentlyViewed1.SelectedIndexChanged
-        Dim li As QSSSystem.GUI.Controls.SharedClasses.QSSListItem = TryCast(Me.cmbRecentlyViewed1.SelectedItem, QSSSystem.GUI.Controls.SharedClasses.QSSListItem)
+        Dim li As TELTANORSystem.GUI.Controls.SharedClasses.TELTANORListItem = TryCast(Me.cmbRecentlyViewed1.SelectedItem, TELTANORSystem.GUI.Controls.SharedClasses.TELTANORListItem)
         ' The blank and separator items carry String.Empty tags and leave _SelectedEmployee
         ' unchanged. Picking an employee only sets _SelectedEmployee; tsmReturn then returns it.
         If li IsNot Nothing AndAlso li.ListItemTag IsNot Nothing AndAlso Format(li.ListItemTag, "") <> "" Then

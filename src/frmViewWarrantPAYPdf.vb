@@ -36,7 +36,7 @@ Public Class frmViewWarrantPAYPdf
 
     End Sub
 
-    Overloads Sub New(ByVal caller As Object, ByVal referenceNode As LinkNode)
+    Sub New(ByVal caller As Object, ByVal referenceNode As LinkNode)
 
         ' The full setup (icons, status strips, districts, security) runs before the caller and
         ' node are stored.

@@ -305,7 +305,7 @@ Public Class frmWAR400
                                                         CurrEndDatePaid,
                                                         CurrWarrantFrom,
                                                         CurrWarrantTo)
-            CurrReportRequestResponse = RequestReport(_MySocketProxy,
+            CurrReportRequestResponse = ReportLauncher.RequestReport(_MySocketProxy,
                                                       reportReqParms,
                                                       CMD, OPT, STATUS)
             ' The response text is shown either way. Only IsOK decides the return value.

@@ -105,14 +105,14 @@ Public Class frmWAR510
     Private Sub PeformStartupChores()
         Me.SetupToolbarAndMenus()
         Me._SSManager = New TELTANORStatusStripManager(Me)
-        Me.ChangeDatePickerStyle(TELTANORDatePickerStyle.TELTANORCalendarButtonAtLeft)
+        ChangeDatePickerStyle(Me, TELTANORDatePickerStyle.TELTANORCalendarButtonAtLeft)
         Me._SSManager.SetUpStatusStrips(True,
                                            True,
                                            True, False,
                                            False, False, True, True,
                                            True,
                                            TELTANORStatusStripMode.ALL, DATA_FORM_MODE.VIEW)
-        Me.ClearDatesOnForm()
+        ClearDatesOnForm(Me)
         ' Replaces the single designer item with the three tagged choices and leaves none
         ' selected, so ValidateData forces the user to pick a date type.
         Me.PopulateSelectBy()
@@ -509,7 +509,7 @@ Public Class frmWAR510
 
                 ElseIf name.Contains("Print") Then
                     'print screen
-                    Me.PrintForm()
+                    PrintForm(Me)
 
                 ElseIf name.Contains("Undo") Then
 

@@ -7,7 +7,7 @@ Imports QSSSystem.GUI
 Partial Public Class frmWAR910
     Inherits VirtualReportForm
 
-    Friend WithEvents QssLabel4 As QSSSystem.GUI.Controls.QSSLabel
+    Friend WithEvents QssLabel4 As TELTANORSystem.GUI.Controls.TELTANORLabel
     Private WithEvents DateEdStart As System.Windows.Forms.MaskedTextBox
     Private WithEvents DateEdEnd As System.Windows.Forms.MaskedTextBox
 
@@ -15,8 +15,8 @@ Partial Public Class frmWAR910
     ''' <summary>
     ''' ZERO_DATE stands for "no date chosen" until real values are set.
     ''' </summary>
-    Dim _currStartDate As Date = QSSSystem.GUI.Controls.QSSDateTimePicker.ZERO_DATE
-    Dim _currEndDate As Date = QSSSystem.GUI.Controls.QSSDateTimePicker.ZERO_DATE
+    Dim _currStartDate As Date = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE
+    Dim _currEndDate As Date = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker.ZERO_DATE
     ''' <summary>
     ''' Read-only reference to the default WAR910 presets, fixed when the form is built.
     ''' </summary>
@@ -43,12 +43,12 @@ Partial Public Class frmWAR910
     Private Sub PeformStartupChores()
 
         SetupToolbarAndMenus()
-        _SSManager = New QSSSystem.QSSNetBase.QSSStatusStripManager(Me)
+        _SSManager = New TELTANORSystem.TELTANORNetBase.TELTANORStatusStripManager(Me)
 
-        ChangeDatePickerStyle(Me, QSSSystem.ConstantsAndStructures.QSSEnumerations.QSSDatePickerStyle.twopickers)
+        ChangeDatePickerStyle(Me, TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORDatePickerStyle.twopickers)
 
         ' ModifiedDateBy mode lets the status bars show who last changed these settings.
-        _SSManager.SetUpStatusStrips(True, True, True, False, False, False, True, True, True, QSSSystem.ConstantsAndStructures.QSSEnumerations.QSSStatusStripMode.ModifiedDateBy, QSSSystem.ConstantsAndStructures.QSSEnumerations.DATA_FORM_MODE.EDIT_MODE)
+        _SSManager.SetUpStatusStrips(True, True, True, False, False, False, True, True, True, TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORStatusStripMode.ModifiedDateBy, TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.DATA_FORM_MODE.EDIT_MODE)
 
         ClearDatesOnForm(Me)
 

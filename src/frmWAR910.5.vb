@@ -7,7 +7,7 @@ Imports TELTANORSystem.GUI.Controls
 Imports WarrantPresets
 
 Partial Public Class frmWAR910
-    Inherits TELTANORSystem.GUI.VirtualReportForm
+    Inherits VirtualReportForm
 
     ''' <summary>
     ''' Request record for the batch report job. ToString lays the fields out at fixed positions, so

@@ -1,6 +1,6 @@
 Imports TELTANORSystem.GUI.Controls
 Imports TELTANORSystem.TELTANORNetBase
-Imports ReportLauncher
+Imports NORVELOR.ReportLauncher
 Imports System.Drawing.Printing
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _

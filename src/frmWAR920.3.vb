@@ -733,28 +733,7 @@ Partial Public Class frmWAR920
         Private _Warrant3 As String = Space(8)
         Private _Warrant4 As String = Space(8)
         Private _Warrant5 As String = Space(8)
-        Private _Warrant6 As String = Space(8)
-        Private _Warrant7 As String = Space(8)
-        Private _Warrant8 As String = Space(8)
-        Private _Warrant9 As String = Space(8)
-        Private _Warrant10 As String = Space(8)
-        Private _Warrant11 As String = Space(8)
-        Private _Warrant12 As String = Space(8)
-        Private _SSN1 As String = Space(9)
-        Private _SSN2 As String = Space(9)
-        Private _SSN3 As String = Space(9)
-        Private _SSN4 As String = Space(9)
-        Private _SSN5 As String = Space(9)
-        Private _SSN6 As String = Space(9)
-        Private _SSN7 As String = Space(9)
-        Private _SSN8 As String = Space(9)
-        Private _SSN9 As String = Space(9)
-        Private _SSN10 As String = Space(9)
-        Private _SSN11 As String = Space(9)
-        Private _SSN12 As String = Space(9)
 
-        Private _HistoryFilename As String = Space(17)
-        Private _RedeemedPostingDate As Date = TELTANORDateTimePicker.ZERO_DATE
 
 #End Region
 

@@ -15,12 +15,12 @@ Imports TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations
 Public Class frmWARAPC
     Implements IDataForm
 
-    Public Event DataFormClosed As IDataForm.DataFormClosedEventHandler
-    Public Event DataFormClosing As IDataForm.DataFormClosingEventHandler
+    Public Event DataFormClosed As IDataForm.DataFormClosedEventHandler Implements IDataForm.DataFormClosed
+    Public Event DataFormClosing As IDataForm.DataFormClosingEventHandler Implements IDataForm.DataFormClosing
 
-    Public Event DataFormShown As IDataForm.DataFormShownEventHandler
+    Public Event DataFormShown As IDataForm.DataFormShownEventHandler Implements IDataForm.DataFormShown
 
-    Public Event DataObjectChanged As IDataForm.DataObjectChangedEventHandler
+    Public Event DataObjectChanged As IDataForm.DataObjectChangedEventHandler Implements IDataForm.DataObjectChanged
 
     Public Property MyLinkNode As LinkNode
 

@@ -638,7 +638,7 @@ Partial Public Class frmWARAPH
                         If (Not Decimal.TryParse(_tempAccountsRecords(lineNoAsInt).Payment, payment)) OrElse
                             (payment = 0) Then
                             Try
-                                grdDetails.CurrentCell = grdDetails.Rows(lineNoAsInt).Cells(PAYMENT)
+                                grdDetails.CurrentCell = grdDetails.Rows(lineNoAsInt).Cells(Me.PAYMENT)
                                 grdDetails.Focus()
                                 grdDetails.BeginEdit(True)
                                 grdDetails.EditingControl.Select()
@@ -655,7 +655,7 @@ Partial Public Class frmWARAPH
                         If Not _AllowNegativeAmount Then
                             If (payment < 0) Then
                                 Try
-                                    grdDetails.CurrentCell = grdDetails.Rows(lineNoAsInt).Cells(PAYMENT)
+                                    grdDetails.CurrentCell = grdDetails.Rows(lineNoAsInt).Cells(Me.PAYMENT)
                                     grdDetails.Focus()
                                     grdDetails.BeginEdit(True)
                                     grdDetails.EditingControl.Select()

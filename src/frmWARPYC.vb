@@ -7,7 +7,7 @@ Imports NORVELOR.WarrantManager
 Imports TELTANORSystem.TELTANORNetBase
 
 Public Class frmWARPYC
-    Implements TELTANORSystem.TELTANORNetBase.IDataForm
+    Implements IDataForm
 
     Private _currWarrantRecord As WarrantRecord
     Private _currPAYAccountsRecords As PAYAccountsRecords
@@ -565,7 +565,7 @@ Public Class frmWARPYC
         Me.CloseForm()
     End Sub
 
-    Public ReadOnly Property CurrDataObject() As Object Implements IDataForm.CurrDataObject
+    Public ReadOnly Property CurrDataObject() As Object
         Get
             Return Me.CurrWarrantRecord
         End Get
@@ -777,7 +777,7 @@ Public Class frmWARPYC
     End Sub
 
 
-    Public Property HatchColor As System.Drawing.Color Implements IDataForm.HatchColor
+    Public Property HatchColor As System.Drawing.Color
         Get
 
         End Get
@@ -789,13 +789,13 @@ Public Class frmWARPYC
     ''' <summary>
     ''' This requires CurrWarrantRecord to be set and throws otherwise.
     ''' </summary>
-    Public ReadOnly Property ID As String Implements IDataForm.ID
+    Public ReadOnly Property ID As String
         Get
             Return Me.CurrWarrantRecord.Value.No
         End Get
     End Property
 
-    Public Property IsDirty As Boolean Implements IDataForm.IsDirty
+    Public Property IsDirty As Boolean
         Get
             Return _isDirty
         End Get
@@ -804,7 +804,7 @@ Public Class frmWARPYC
         End Set
     End Property
 
-    Public Property Mode As TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.DATA_FORM_MODE Implements IDataForm.Mode
+    Public Property Mode As TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.DATA_FORM_MODE
         Get
             Return _mode
         End Get
@@ -852,7 +852,7 @@ Public Class frmWARPYC
     ''' With a Form caller the dialog is modal and owned by that form. Without one it is modal and
     ''' unowned.
     ''' </summary>
-    Public Sub ShowForm(caller As Object) Implements TELTANORSystem.TELTANORNetBase.IDataForm.ShowForm
+    Public Sub ShowForm(caller As Object) Implements IDataForm.ShowForm
         Dim hostForm As Form = TryCast(caller, Form)
         If hostForm IsNot Nothing Then
 

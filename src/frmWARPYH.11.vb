@@ -4,7 +4,7 @@ Imports TELTANORSystem.TELTANORNetBase
 
 Partial Public Class frmWARPYH
     Inherits System.Windows.Forms.Form
-    Implements TELTANORSystem.TELTANORNetBase.IDataForm
+    Implements IDataForm
 
     ''' <summary>
     ''' Looks up the transaction control record for one year and month and blocks until the reply
@@ -233,6 +233,5 @@ Partial Public Class frmWARPYH
         qcbSubjVD.SelectedValue = "0"
         btnAddEntryVD.PerformClick()
     End Sub
-    Private Delegate Sub UpdateAcctClassClipText(ByVal clipText As String)
 
 End Class

@@ -747,7 +747,7 @@ Partial Public Class frmWARPYH
             btnAddSamplesFA.Visible = True
             btnAddSamplesVD.Visible = True
         End If
-        _ClearControls = AddressOf _ClearControlsRetirementInfo
+        _ClearControls = _ClearControlsRetirementInfo
         If TWIN = 0 Then
             AssignColumnIndices()
         End If

@@ -11,7 +11,7 @@ Imports System.Text
 
 Partial Public Class frmWARPYH
     Inherits System.Windows.Forms.Form
-    Implements Databases.PERMAST.IDataForm
+    Implements IDataForm
 
 #Region "Private Members"
 

@@ -75,10 +75,10 @@ Partial Public Class frmWARPYH
     ''' These events are declared with IDataForm's delegate types. RaiseEvent on one that has no
     ''' listeners does nothing.
     ''' </summary>
-    Public Event DataFormClosed As IDataForm.DataFormClosedEventHandler
-    Public Event DataFormClosing As IDataForm.DataFormClosingEventHandler
-    Public Event DataFormShown As IDataForm.DataFormShownEventHandler
-    Public Event DataObjectChanged As IDataForm.DataObjectChangedEventHandler
+    Public Event DataFormClosed As IDataForm.DataFormClosedEventHandler Implements IDataForm.DataFormClosed
+    Public Event DataFormClosing As IDataForm.DataFormClosingEventHandler Implements IDataForm.DataFormClosing
+    Public Event DataFormShown As IDataForm.DataFormShownEventHandler Implements IDataForm.DataFormShown
+    Public Event DataObjectChanged As IDataForm.DataObjectChangedEventHandler Implements IDataForm.DataObjectChanged
 
 #Region "Constants"
 

@@ -378,7 +378,7 @@ Public Class ucPAYHandWarrantSearch
             ' The blank first item stands for all years.
             .AddItem("", "")
             Dim i As Integer = 0
-            For Each year In years
+            For Each year As String In years
                 .AddItem(year, year)
                 If year = USERSEC_CHGFY.LogonYear.ToString() Then selectedindex = i
                 i += 1

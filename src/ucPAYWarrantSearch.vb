@@ -170,7 +170,7 @@ Public Class ucPAYWarrantSearch
         If (Trim(CurrDist) <> "") AndAlso (CurrDist <> "00") AndAlso (Trim(CurrFY) <> "") Then
             Dim dconame As String = CoreRoutines.GetFixedLengthString(CurrDist, 3, "0"c, False)
             Dim fy As String = getFullYear(CurrFY)
-            Dim diObject As General_Ledger.GLDSYSDistrictRecord = GetGLDSYSDistrictObject(dconame, fy)
+            Dim diObject As GlobalServerCalls.GLDSYSDistrict = GetGLDSYSDistrictObject(dconame, fy)
             If diObject Is Nothing Then
                 DisplayStatusInMainForm("The selected Dist/FY information is not available")
                 Return False
