@@ -6,6 +6,10 @@ set -e
 cd "$(dirname "$0")"
 dotnet build NORVELOR.sln -nologo -v q >/dev/null
 export MONO_IOMAP=all
+# Documents are written with the system's default encoding: a one-byte charset keeps them byte-for-byte.
+export LANG=C
+# The control center's job menu (Finance Reports) is the stand-in in stubs/qssjobmenu.
+export TELTANOR_PATHEXE=${TELTANOR_PATHEXE:-$PWD/stubs/qssjobmenu/bin}
 log=$(mktemp)
 mono stubs/WarrantServer/bin/Debug/net48/WarrantServer.exe 0 >"$log" &
 server=$!

@@ -162,6 +162,14 @@ Public Class ReportRequest
         Return Me.RepName = other.RepName
     End Function
 
+    ''' <summary>
+    ''' Hashes RepName as Equals compares it, so requests for the same report find one another as
+    ''' keys of ReportLauncher.CurrLaunchedReportsDictionary.
+    ''' </summary>
+    Public Overrides Function GetHashCode() As Integer
+        Return If(Me.RepName, "").GetHashCode()
+    End Function
+
     Public Shared Operator =(a As ReportRequest, b As ReportRequest) As Boolean
         ' a must not be Nothing, since Equals is called on it.
         Return a.Equals(b)

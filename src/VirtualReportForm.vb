@@ -151,7 +151,14 @@ Public Class VirtualReportForm
         RaiseEvent DataFormClosing(Me, e)
     End Sub
 
+    ''' <summary>
+    ''' A closed report leaves ReportLauncher.CurrLaunchedReportsDictionary, so its node opens a new one.
+    ''' </summary>
     Private Sub VirtualReportForm_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
+        Dim open As VirtualReportForm = Nothing
+        If _currReportRequest IsNot Nothing AndAlso ReportLauncher.CurrLaunchedReportsDictionary.TryGetValue(_currReportRequest, open) AndAlso open Is Me Then
+            ReportLauncher.CurrLaunchedReportsDictionary.Remove(_currReportRequest)
+        End If
         RaiseEvent DataFormClosed(Me, e)
     End Sub
 #End Region

@@ -21,6 +21,14 @@ Friend Class WarrantPresets
     ''' InitPresetsDictionary, so the dictionary is complete before any caller can reach it.
     ''' </summary>
     Public Shared ReadOnly DefaultWarrantPresets As WarrantPresets = New WarrantPresets
+
+    ''' <summary>
+    ''' Declared so that DefaultWarrantPresets is built at its first use (after start-up has set
+    ''' the user's district and year that the presets default to), not earlier at the runtime's
+    ''' choice.
+    ''' </summary>
+    Shared Sub New()
+    End Sub
 	
 	Private ReadOnly _presetsDictionary As Dictionary(Of String, IWarrantPreset) = New Dictionary(Of String, IWarrantPreset)
 	Private ReadOnly _war303 As WAR303Presets = New WAR303Presets

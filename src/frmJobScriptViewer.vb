@@ -17,7 +17,8 @@ Public Class frmJobScriptViewer
         Using viewer As New frmJobScriptViewer
             viewer.lblJobNumber.Text = "Job No: " & Trim(jobNumber)
             If jobScript IsNot Nothing Then viewer.txtJobScript.Text = jobScript.ToString()
-            viewer.txtJobScript.SelectionLength = 0
+            ' Focus starts on Close, so the script is not shown all selected.
+            viewer.ActiveControl = viewer.btnClose
             viewer.ShowDialog(owner)
         End Using
     End Sub

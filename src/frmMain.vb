@@ -185,8 +185,18 @@ Public Class frmMain
             Case "WARAPV" : Call New frmViewWarrantAPYPdf(Me, node).Show()
             Case "WARPYV" : Call New frmViewWarrantPAYPdf(Me, node).Show()
             Case Else
-                Dim reportForm As VirtualReportForm = ReportLauncher.GetReportForm(Me, node, New ReportRequest With {.RepName = node.Name})
-                If reportForm IsNot Nothing Then reportForm.Show()
+                ' One form per report: a report already open is brought forward.
+                Dim request As New ReportRequest With {.RepName = node.Name}
+                Dim reportForm As VirtualReportForm = Nothing
+                If Not ReportLauncher.CurrLaunchedReportsDictionary.TryGetValue(request, reportForm) OrElse reportForm.IsDisposed Then
+                    reportForm = ReportLauncher.GetReportForm(Me, node, request)
+                    If reportForm IsNot Nothing Then ReportLauncher.CurrLaunchedReportsDictionary(request) = reportForm
+                End If
+                If reportForm IsNot Nothing Then
+                    reportForm.Show()
+                    reportForm.BringToFront()
+                    reportForm.Activate()
+                End If
         End Select
         EnableCommands()
     End Sub

@@ -455,7 +455,11 @@ Public Class frmViewWarrantAPYPdf
             Dim hwnd As Integer
             ' This opens the file with whatever application Windows associates with its extension.
             ' A show command of 1 is SW_SHOWNORMAL. The return value is not checked.
-            hwnd = CType(ShellExecuteA(Me.Handle, "open", PDF, "", "", 1), Integer)
+            Try
+                hwnd = CType(ShellExecuteA(Me.Handle, "open", PDF, "", "", 1), Integer)
+            Catch ex As DllNotFoundException
+                ' Without Windows' shell32 nothing opens the file; the written file is the result.
+            End Try
             Exit Sub
         Else
             Exit Sub

@@ -447,7 +447,11 @@ Public Class frmViewWarrantPAYPdf
             DisplayStatus("open PDF: " & tempfilename)
             ' "open" launches the program associated with the file extension. A show command of 1
             ' is SW_SHOWNORMAL.
-            ShellExecuteA(Me.Handle, "open", tempfilename, "", "", 1)
+            Try
+                ShellExecuteA(Me.Handle, "open", tempfilename, "", "", 1)
+            Catch ex As DllNotFoundException
+                ' Without Windows' shell32 nothing opens the file; the written file is the result.
+            End Try
         End If
 
     End Sub

@@ -712,6 +712,9 @@ Partial Public Class frmWARPYH
 #Region "Form Events"
 
     Private Sub frmWARPYH_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        ' A failed Validating of the focused box (e.g. an existing warrant number in view mode)
+        ' must not keep the dialog open.
+        e.Cancel = False
         _FormIsClosing = True
 
         ' Restoring the window first means the saved bounds are the normal ones, not the maximized

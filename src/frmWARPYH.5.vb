@@ -23,8 +23,8 @@ Partial Public Class frmWARPYH
             Mode = TELTANOREnumerations.DATA_FORM_MODE.VIEW_MODE
             Exit Sub
         End If
-        ' Once in view mode, this routine never moves the form back to add mode.
-        If Mode = TELTANOREnumerations.DATA_FORM_MODE.VIEW_MODE Then Exit Sub
+        ' A caller that asked for add mode (Add from) keeps it.
+        If Mode = TELTANOREnumerations.DATA_FORM_MODE.ADD_MODE Then Exit Sub
         'when searching get too many extraneous results if don't have at least one criteria
 
         If CurrWarrantRecord IsNot Nothing AndAlso VB.Format(CurrWarrantRecord.Value.No) <> "" AndAlso VB.Format(CurrWarrantRecord.Value.Status) <> "D" Then

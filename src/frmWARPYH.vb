@@ -202,10 +202,7 @@ Partial Public Class frmWARPYH
     Private _ClearControlsPayAmounts As Microsoft.VisualBasic.Collection
 
     Friend _LocationDist As String
-    ''' <summary>
-    ''' This is Nothing until created, as are the other DataTable fields here.
-    ''' </summary>
-    Private _LocationTable As DataTable
+    Private _LocationTable As New DataTable
     Private _LocationColumnsAdded As Boolean
     ''' <summary>
     ''' An array field declared without a size is Nothing until assigned, so reading Length or
@@ -213,7 +210,7 @@ Partial Public Class frmWARPYH
     ''' </summary>
     Private _Locations() As LOCATION
 
-    Private _FinancialAccountsTable As DataTable
+    Private _FinancialAccountsTable As New DataTable
 
     Private _IsAcctLookupDone As Boolean
 
@@ -238,8 +235,8 @@ Partial Public Class frmWARPYH
     ''' </summary>
     Private _VolDeds() As GlobalServerCalls.VolDed
 
-    Private _VolDedTable As DataTable
-    Private _VDSelectedTable As DataTable
+    Private _VolDedTable As New DataTable
+    Private _VDSelectedTable As New DataTable
 
     Private _initwarr As WarrantManager.InitWarr
     Private _MyLinkNode As LinkNode
@@ -257,7 +254,7 @@ Partial Public Class frmWARPYH
     ''' This is Nothing until assigned, the same as _Locations.
     ''' </summary>
     Private _CurrStatDedProfiles() As W4Manager.STAT_DED_PROFILE_RECORD
-    Private _StatDedTable As DataTable
+    Private _StatDedTable As New DataTable
     Private _StatDedColumnsAdded As Boolean
 
     Private _PaySchedDist As String
@@ -266,16 +263,16 @@ Partial Public Class frmWARPYH
     ''' This is Nothing until assigned, the same as _Locations.
     ''' </summary>
     Private _CurrPaySchedules() As M_PAY_SCHEDULE
-    Private _PaySchedTable As DataTable
+    Private _PaySchedTable As New DataTable
     ''' <summary>
     ''' This is Nothing until assigned, the same as _Locations.
     ''' </summary>
     Private _CurrPayScheduleCodes() As GlobalServerCalls.PayScheduleCode
-    Private _PaySchedCodesTable As DataTable
+    Private _PaySchedCodesTable As New DataTable
     Private _PaySchedColumnsAdded As Boolean
 
     'TID 847
-    Private _PayTypeTable As DataTable
+    Private _PayTypeTable As New DataTable
     Private _PayTypeColumnsAdded As Boolean
 
     ''' <summary>

@@ -27,6 +27,13 @@ Public NotInheritable Class DataStore
         End SyncLock
     End Sub
 
+    ''' <summary>The data folder (stored files such as data/documents/ lie under it).</summary>
+    Public Shared ReadOnly Property Folder As String
+        Get
+            Return _dataDir
+        End Get
+    End Property
+
     ''' <summary>
     ''' The rows of a table (empty when the file is missing); column names ignore case. Rows of
     ''' data/&lt;name&gt;.*.txt follow those of data/&lt;name&gt;.txt, so each job area seeds its own file.

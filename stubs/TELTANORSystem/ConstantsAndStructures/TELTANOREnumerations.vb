@@ -213,11 +213,11 @@ Namespace TELTANORSystem.ConstantsAndStructures
             Standard
         End Enum
 
-        ''' <summary>A person's gender.</summary>
+        ''' <summary>A person's gender (frmEmpSearch shows 0 as "M", 1 as "F", others as "-").</summary>
         Public Enum GENDERINFO
-            UNKNOWN_GENDER
             MALE
             FEMALE
+            UNKNOWN_GENDER
         End Enum
 
         ''' <summary>

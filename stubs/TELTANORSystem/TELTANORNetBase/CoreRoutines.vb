@@ -9,13 +9,15 @@ Namespace TELTANORSystem.TELTANORNetBase
         ''' <summary>
         ''' Cuts or fills value to length characters. By default the fill goes on the left
         ''' ("5", 3, "0" → "005"); padRight = True keeps the text on the left ("AB", 4, " " → "AB  ").
-        ''' A longer value keeps its first length characters.
+        ''' A longer value keeps its first length characters. Zero fill keeps a minus sign in front
+        ''' ("-40", 6, "0" → "-00040"), so the text still reads as the number.
         ''' </summary>
         Public Function GetFixedLengthString(value As String, length As Integer, fillChar As String, Optional padRight As Boolean = False) As String
             Dim text As String = If(value, "")
             Dim fill As Char = If(String.IsNullOrEmpty(fillChar), " "c, fillChar.Chars(0))
             If text.Length >= length Then Return text.Substring(0, length)
             If padRight Then Return text.PadRight(length, fill)
+            If fill = "0"c AndAlso text.StartsWith("-") Then Return "-" & text.Substring(1).PadLeft(length - 1, fill)
             Return text.PadLeft(length, fill)
         End Function
 

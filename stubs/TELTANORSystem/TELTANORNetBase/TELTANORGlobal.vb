@@ -103,8 +103,8 @@ Namespace TELTANORSystem.TELTANORNetBase
 #Region " Paths and icons "
 
         ''' <summary>
-        ''' The user's data folder (TELTANOR_QCCUSER, else ~/.local/share/TELTANOR/QCCUser); made when
-        ''' missing.
+        ''' The user's data folder (TELTANOR_QCCUSER, else ~/.local/share/TELTANOR/QCCUser); made, with
+        ''' its temp folder (where the program writes the documents it opens), when missing.
         ''' </summary>
         Public ReadOnly Property TELTANORPathDataQCCUser As String
             Get
@@ -112,15 +112,20 @@ Namespace TELTANORSystem.TELTANORNetBase
                 If String.IsNullOrEmpty(folder) Then
                     folder = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "TELTANOR", "QCCUser")
                 End If
-                Directory.CreateDirectory(folder)
+                Directory.CreateDirectory(Path.Combine(folder, "temp"))
                 Return folder
             End Get
         End Property
 
-        ''' <summary>Folder of the running program.</summary>
+        ''' <summary>
+        ''' Folder of the vendor's programs (TELTANOR_PATHEXE, e.g. stubs/qssjobmenu/bin, which holds
+        ''' the job-menu stand-in qsscontrolcenter/qssjobmenu.exe), else the folder of the running program.
+        ''' </summary>
         Public ReadOnly Property TELTANORPathEXE As String
             Get
-                Return AppDomain.CurrentDomain.BaseDirectory.TrimEnd(Path.DirectorySeparatorChar)
+                Dim folder As String = GetTELTANORStringRes("PATHEXE")
+                If String.IsNullOrEmpty(folder) Then folder = AppDomain.CurrentDomain.BaseDirectory
+                Return folder.TrimEnd(Path.DirectorySeparatorChar)
             End Get
         End Property
 

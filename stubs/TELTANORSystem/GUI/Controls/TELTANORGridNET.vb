@@ -36,6 +36,8 @@ Namespace TELTANORSystem.GUI.Controls
         Private _GlobalAccountClass As New TELTANORAccountClass
         Private _GlobalGLDSYSDistrict As DISTRICT
         Private _LastOutputFile As String
+        ''' <summary>True while CellValidating handlers run.</summary>
+        Private _ValidatingCell As Boolean
 
 #Region " Designer settings "
         Public Property AllowAddNew As Boolean
@@ -183,8 +185,17 @@ Namespace TELTANORSystem.GUI.Controls
             Return CellAt(column, rowIndex).Value
         End Function
 
-        ''' <summary>Sets the cell in column (index or name) and row; a cell being edited shows the value at once.</summary>
+        ''' <summary>
+        ''' Sets the cell in column (index or name) and row; a cell being edited shows the value at
+        ''' once. A value for the new row (the empty row at the end) makes it a row of the grid first,
+        ''' as typing into it does; the current cell stays on it.
+        ''' </summary>
         Public Sub SetCellValue(column As Object, rowIndex As Integer, value As Object)
+            If Rows(rowIndex).IsNewRow Then
+                Dim currentColumn As Integer = If(CurrentCell IsNot Nothing AndAlso CurrentCell.RowIndex = rowIndex, CurrentCell.ColumnIndex, -1)
+                Rows.Insert(rowIndex, 1)
+                If currentColumn >= 0 Then CurrentCell = Rows(rowIndex).Cells(currentColumn)
+            End If
             Dim cell As DataGridViewCell = CellAt(column, rowIndex)
             cell.Value = value
             If cell.IsInEditMode AndAlso EditingControl IsNot Nothing Then EditingControl.Text = Convert.ToString(value)
@@ -237,6 +248,25 @@ Namespace TELTANORSystem.GUI.Controls
             If text.IndexOfAny({","c, """"c, ControlChars.Cr, ControlChars.Lf}) < 0 Then Return text
             Return """" & text.Replace("""", """""") & """"
         End Function
+
+        ''' <summary>
+        ''' Ends the edit of the current cell. Called while that cell is being validated (from a
+        ''' CellValidating handler) it returns False at once, as the .NET grid does, instead of
+        ''' validating the cell again without end.
+        ''' </summary>
+        Public Shadows Function EndEdit() As Boolean
+            If _ValidatingCell Then Return False
+            Return MyBase.EndEdit()
+        End Function
+
+        Protected Overrides Sub OnCellValidating(e As DataGridViewCellValidatingEventArgs)
+            _ValidatingCell = True
+            Try
+                MyBase.OnCellValidating(e)
+            Finally
+                _ValidatingCell = False
+            End Try
+        End Sub
 
         ''' <summary>An editable grid puts an entered editable cell into edit mode.</summary>
         Protected Overrides Sub OnCellEnter(e As DataGridViewCellEventArgs)
