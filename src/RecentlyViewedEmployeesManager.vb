@@ -22,11 +22,14 @@ Public Class RecentlyViewedEmployeesManager
     Private _subQueueSize As Integer = 0
 
     ''' <summary>
-    ''' Folder the serialized list is written to while it is read back (ends with a separator).
+    ''' Folder the serialized list is written to while it is read back (ends with a separator);
+    ''' made when missing.
     ''' </summary>
     Public Shared ReadOnly Property SerializationFolder As String
         Get
-            Return Path.Combine(TELTANORGlobal.TELTANORPathDataQCCUser, "Data") & Path.DirectorySeparatorChar
+            Dim folder As String = Path.Combine(TELTANORGlobal.TELTANORPathDataQCCUser, "Data")
+            Directory.CreateDirectory(folder)
+            Return folder & Path.DirectorySeparatorChar
         End Get
     End Property
 

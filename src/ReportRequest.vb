@@ -87,12 +87,12 @@ Public Class ReportRequest
                 Dim keyValueSplit As String() = Split(str, "=")
                 key = Trim(keyValueSplit(0))
                 value = keyValueSplit(1)
-                Try : value.Replace(","c, Space(1)) : Catch ex As Exception : End Try
+                Try : value = value.Replace(","c, Space(1)) : Catch ex As Exception : End Try
                 value = Trim(value)
             Else
                 key = Nothing
                 value = Trim(str)
-                Try : value.Replace(","c, Space(1)) : Catch ex As Exception : End Try
+                Try : value = value.Replace(","c, Space(1)) : Catch ex As Exception : End Try
                 value = Trim(value)
             End If
 

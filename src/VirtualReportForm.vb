@@ -143,7 +143,17 @@ Public Class VirtualReportForm
 #End Region
 
 #Region " Form Events "
+    ''' <summary>
+    ''' A report run alone from the command line (no node) is up: the start-up progress window
+    ''' ("Launching Report..") closes, as the main window closes it on the normal start.
+    ''' </summary>
     Private Sub VirtualReportForm_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+        If _referenceNode Is Nothing Then
+            Try
+                TELTANORSystem.TELTANORNetBase.TELTANORGlobal.CloseProgress()
+            Catch ex As Exception
+            End Try
+        End If
         RaiseEvent DataFormShown(Me, e)
     End Sub
 

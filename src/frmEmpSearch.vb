@@ -1197,6 +1197,7 @@ Public Class frmEmpSearch
         SetupIcons()
         LoadDistrictDropdown()
         LoadGETEMX()
+        LoadRecentlyViewedEmployeesManager()
 
         ' Districts are loaded first so the stored district can be selected. Only values 1 through
         ' 98 are applied.
@@ -1210,7 +1211,7 @@ Public Class frmEmpSearch
         Dim li As TELTANORSystem.GUI.Controls.SharedClasses.TELTANORListItem = TryCast(Me.cmbRecentlyViewed1.SelectedItem, TELTANORSystem.GUI.Controls.SharedClasses.TELTANORListItem)
         ' The blank and separator items carry String.Empty tags and leave _SelectedEmployee
         ' unchanged. Picking an employee only sets _SelectedEmployee; tsmReturn then returns it.
-        If li IsNot Nothing AndAlso li.ListItemTag IsNot Nothing AndAlso Format(li.ListItemTag, "") <> "" Then
+        If li IsNot Nothing AndAlso TypeOf li.ListItemTag Is Employee Then
             _SelectedEmployee = Employee.ToStructure(CType(li.ListItemTag, Employee))
         End If
     End Sub

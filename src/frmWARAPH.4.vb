@@ -370,6 +370,7 @@ Partial Public Class frmWARAPH
             End If
         End If
 
+        Return _AddSucceeded
     End Function
 
     ''' <summary>

@@ -261,9 +261,9 @@ Partial Public Class frmWARAPH
 		' correct warrant number as well when trying to pay 1099 on payment history
 		' Clear any previous status message
 		Me.DisplayStatus("")
-		' Browse and scan modes, and a number that cannot be edited (a warrant on view), skip the
-		' duplicate check.
-		If Me.Mode = TELTANOREnumerations.DATA_FORM_MODE.Browse_Record_Mode Or Me.Mode = TELTANOREnumerations.DATA_FORM_MODE.Scan_Records_Mode Or Not txtWarrantNo.Editable Then Exit Sub
+		' Browse and scan modes, and a number not typed since it was shown or last checked (a
+		' warrant on view, a warrant just added), skip the duplicate check.
+		If Me.Mode = TELTANOREnumerations.DATA_FORM_MODE.Browse_Record_Mode Or Me.Mode = TELTANOREnumerations.DATA_FORM_MODE.Scan_Records_Mode Or Not txtWarrantNo.Modified Then Exit Sub
 
 		Dim SWarr As String
 		SWarr = Trim(Me.txtWarrantNo.Text)

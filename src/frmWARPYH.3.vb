@@ -354,6 +354,7 @@ Partial Public Class frmWARPYH
             End If
 
         End If
+        Return _AddSucceeded
 
     End Function
 

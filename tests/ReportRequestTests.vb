@@ -21,6 +21,10 @@ Public Class ReportRequestTests
         Assert.Equal("QFINANCE", req.ModID)
         Assert.Equal("b", req.Group)
         Assert.Null(NORVELOR.ReportRequest.Parse(New String() {}))
+        ' The comma-delimited form: the comma after a value is dropped.
+        Dim commaReq As NORVELOR.ReportRequest = NORVELOR.ReportRequest.Parse({"PORT=4000,", "WAR911,", "group=night,"})
+        Assert.Equal("WAR911", commaReq.RepName)
+        Assert.Equal("night", commaReq.Group)
     End Sub
 
 End Class

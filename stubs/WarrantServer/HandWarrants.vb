@@ -46,7 +46,7 @@ Public Module HandWarrants
                 If row("Hand") <> "Y" OrElse row("Type") <> type Then Continue For
                 If dist <> "" AndAlso row("DiNo") <> Xds.Dist2(dist) Then Continue For
                 If fy <> "" AndAlso row("YrNo") <> Xds.Yr2(fy) Then Continue For
-                If fromNo <> "" AndAlso (CLng(row("No")) < CLng(fromNo) OrElse CLng(row("No")) > CLng(toNo)) Then Continue For
+                If fromNo <> "" AndAlso (Val(row("No")) < Val(fromNo) OrElse Val(row("No")) > Val(toNo)) Then Continue For
                 If dateFrom <> "" AndAlso (row("DatePaid") < dateFrom OrElse row("DatePaid") > dateTo) Then Continue For
                 If status <> "" AndAlso status <> "A" AndAlso row("Status") <> status Then Continue For
                 records.Add(ToWarrant(row).AsString(conn.ServerDataType))

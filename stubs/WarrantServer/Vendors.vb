@@ -1,7 +1,6 @@
 ' Stand-in for the finance server's vendor master and AP option look-ups (PROTOCOL.md F26 GLD/GLD 50/21
 ' vendor, F28 GLD/GLD 50/04 additional addresses, F27 GLD/GLD 52/11 hold messages and 1099 codes,
 ' F29 GLD/AP 10/06 hand-warrant account check, F30 GLD/AP 10/03 CSSF option).
-Imports System.Globalization
 Imports TELTANORSystem.Databases
 
 ''' <summary>

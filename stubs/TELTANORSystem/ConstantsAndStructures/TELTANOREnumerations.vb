@@ -13,7 +13,8 @@ Namespace TELTANORSystem.ConstantsAndStructures
         ''' <summary>
         ''' Mode of a data form. The forms each use their own names for the same few modes, and a
         ''' mode set in one file is tested in another (ucHandWarrantSearch passes DM_ADD_MODE, frmWARAPH
-        ''' tests Add), so the names of one mode share one value.
+        ''' tests Add; frmWARAPH's own Add sets Maintenance and its add-from display tests it), so the
+        ''' names of one mode share one value.
         ''' </summary>
         Public Enum DATA_FORM_MODE
             None = 0
@@ -27,6 +28,7 @@ Namespace TELTANORSystem.ConstantsAndStructures
             DM_ADD_MODE = 1
             form_ADD = 1
             IS_NEW = 1
+            Maintenance = 1
 
             VIEW = 2
             VIEW_MODE = 2
@@ -47,7 +49,6 @@ Namespace TELTANORSystem.ConstantsAndStructures
             BUSY_MODE = 5
             CurrRcdMode = 6
             DataInput_Mode = 7
-            Maintenance = 8
             Query = 9
             Retrieve = 10
             Scan_Records_Mode = 11

@@ -118,7 +118,8 @@ Namespace TELTANORSystem.TELTANORNetBase
             _MessagePanel.Visible = showMessage
             _ProgressbarPanel.Visible = showProgress
             _DataAccessModePanel.Visible = showDataAccessMode
-            _UsersecPanel.Visible = showUsersec
+            ' A usersec string set before (setUsersecString) stays shown.
+            _UsersecPanel.Visible = showUsersec OrElse _UsersecPanel.Text <> ""
             _UserPanel.Visible = showUser
             _DistrictPanel.Visible = showDistrict
             _DatePanel.Visible = showDate

@@ -312,6 +312,11 @@ Namespace TELTANORSystem.GUI.Controls
             If selectAll Then Me.SelectAll()
         End Sub
 
+        ''' <summary>Raises Validating for the grid ending the edit of the cell.</summary>
+        Friend Sub ValidateEdit()
+            OnValidating(New System.ComponentModel.CancelEventArgs())
+        End Sub
+
         Protected Overrides Sub OnTextChanged(e As EventArgs)
             MyBase.OnTextChanged(e)
             If _Grid IsNot Nothing AndAlso _Grid.IsCurrentCellInEditMode Then

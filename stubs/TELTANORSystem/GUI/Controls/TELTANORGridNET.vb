@@ -38,6 +38,8 @@ Namespace TELTANORSystem.GUI.Controls
         Private _LastOutputFile As String
         ''' <summary>True while CellValidating handlers run.</summary>
         Private _ValidatingCell As Boolean
+        ''' <summary>Text the Validating handlers of an account-class editing control put in it.</summary>
+        Private _EditorText As String
 
 #Region " Designer settings "
         Public Property AllowAddNew As Boolean
@@ -259,13 +261,31 @@ Namespace TELTANORSystem.GUI.Controls
             Return MyBase.EndEdit()
         End Function
 
+        ''' <summary>
+        ''' An account-class cell being edited validates its editing control first: the handlers a
+        ''' form hangs on the control's Validating (e.g. pseudo-code resolution) would not run
+        ''' otherwise, as the control keeps no focus of its own when the edit ends. Text they put in
+        ''' the control is what the cell takes at the end of the edit.
+        ''' </summary>
         Protected Overrides Sub OnCellValidating(e As DataGridViewCellValidatingEventArgs)
             _ValidatingCell = True
             Try
+                Dim accountEditor As TELTANORAccountClassEditingControl = TryCast(EditingControl, TELTANORAccountClassEditingControl)
+                If accountEditor IsNot Nothing Then
+                    Dim shown As String = accountEditor.Text
+                    accountEditor.ValidateEdit()
+                    _EditorText = If(accountEditor.Text <> shown, accountEditor.Text, Nothing)
+                End If
                 MyBase.OnCellValidating(e)
             Finally
                 _ValidatingCell = False
             End Try
+        End Sub
+
+        Protected Overrides Sub OnCellEndEdit(e As DataGridViewCellEventArgs)
+            If _EditorText IsNot Nothing Then Rows(e.RowIndex).Cells(e.ColumnIndex).Value = _EditorText
+            _EditorText = Nothing
+            MyBase.OnCellEndEdit(e)
         End Sub
 
         ''' <summary>An editable grid puts an entered editable cell into edit mode.</summary>

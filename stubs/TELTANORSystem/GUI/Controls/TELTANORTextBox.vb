@@ -35,6 +35,17 @@ Namespace TELTANORSystem.GUI.Controls
         Public Property ContentSpec As TELTANORTextSpec
         Public Property MoneyPrecision As Integer = 2
 
+        ''' <summary>Text set by code clears Modified, as the Windows edit control does.</summary>
+        Public Overrides Property Text As String
+            Get
+                Return MyBase.Text
+            End Get
+            Set(value As String)
+                MyBase.Text = value
+                Modified = False
+            End Set
+        End Property
+
         ''' <summary>False makes the box read-only in BackColorOnUnEditable; True brings back its colour.</summary>
         Public Property Editable As Boolean
             Get
