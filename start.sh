@@ -6,8 +6,8 @@ set -e
 cd "$(dirname "$0")"
 dotnet build NORVELOR.sln -nologo -v q >/dev/null
 export MONO_IOMAP=all
-# Documents are written with the system's default encoding: a one-byte charset keeps them byte-for-byte.
-export LANG=C
+# US culture (amounts), and a one-byte default encoding so documents are written byte for byte.
+export LANG=en_US.ISO-8859-1
 # The control center's job menu (Finance Reports) is the stand-in in stubs/qssjobmenu.
 export TELTANOR_PATHEXE=${TELTANOR_PATHEXE:-$PWD/stubs/qssjobmenu/bin}
 log=$(mktemp)
