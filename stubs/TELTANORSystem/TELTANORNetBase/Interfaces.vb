@@ -1,13 +1,8 @@
 ' Stand-in for the vendor framework (TELTANORSystem): the interfaces of the framework's data-entry
-' forms (IDataForm, IDataEntryForm and the pieces it is made of, ICaller, IProxyMaster, IQSServices).
+' forms (IDataEntryForm and the pieces it is made of, ICaller, IProxyMaster, IQSServices).
 Imports TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations
 
 Namespace TELTANORSystem.TELTANORNetBase
-
-    ''' <summary>A form the framework can show for a caller.</summary>
-    Public Interface IDataForm
-        Sub ShowForm(caller As Object)
-    End Interface
 
     Public Interface IClose
         Sub CloseForm()
