@@ -98,8 +98,4 @@ Public Class MySocketCallBack
         RaiseEvent NotifyServerTimeout(sender)
     End Sub
 
-    Public Overrides Sub OnErrorInfo(ByVal sender As Object, ByVal errorNumber As Integer, ByVal info As String)
-        RaiseEvent NotifyErrorInfo(sender, errorNumber, info)
-    End Sub
-
 End Class

@@ -12,7 +12,6 @@ Public Class VirtualReportForm
 #Region " Member Variables "
     Private _referenceNode As LinkNode
     Private _currReportRequest As ReportRequest
-    Private _isDirty As Boolean = False
 #End Region
 
 #Region " Constructors "
@@ -35,28 +34,7 @@ Public Class VirtualReportForm
 #End Region
 
 #Region " Properties "
-    ''' <summary>
-    ''' The menu node the screen was opened from (Nothing for a command-line report).
-    ''' </summary>
-    Protected ReadOnly Property ReferenceNode As LinkNode
-        Get
-            Return _referenceNode
-        End Get
-    End Property
-
-    Protected ReadOnly Property CurrReportRequest As ReportRequest
-        Get
-            Return _currReportRequest
-        End Get
-    End Property
-
     Public Overridable Property HatchColor As Color
-
-    Protected ReadOnly Property IsDirty As Boolean
-        Get
-            Return _isDirty
-        End Get
-    End Property
 #End Region
 
 #Region " IDataForm "
@@ -104,11 +82,9 @@ Public Class VirtualReportForm
     End Sub
 
     Public Overridable Sub ClearDirtyFlag() Implements IDataForm.ClearDirtyFlag
-        _isDirty = False
     End Sub
 
     Public Overridable Sub SetDirtyFlag() Implements IDataForm.SetDirtyFlag
-        _isDirty = True
     End Sub
 
     Public Overridable Sub GetData() Implements IDataForm.GetData

@@ -66,9 +66,9 @@ Public Module Documents
                 If Not IsZero(fromDate) AndAlso String.CompareOrdinal(r("DocDate"), fromDate) < 0 Then Continue For
                 If Not IsZero(toDate) AndAlso String.CompareOrdinal(r("DocDate"), toDate) > 0 Then Continue For
                 records.Add(r("WarrantNo").PadLeft(8, "0"c) & r("DocumentId").PadLeft(9, "0"c) & ShowDate(r("DocDate")) &
-                            Field(r("Description"), 60) & Field(r("FileType"), 4) & ShowDate(r("UploadDate")) &
-                            CInt(Val(r("ViewedCount"))).ToString("D4") & Field(r("RemoteUserId"), 30) &
-                            ShowDate(r("DateLastViewed")) & Field(r("TimeLastViewed"), 5) & Space(20))
+                            Fixed(r("Description"), 60) & Fixed(r("FileType"), 4) & ShowDate(r("UploadDate")) &
+                            CInt(Val(r("ViewedCount"))).ToString("D4") & Fixed(r("RemoteUserId"), 30) &
+                            ShowDate(r("DateLastViewed")) & Fixed(r("TimeLastViewed"), 5) & Space(20))
             Next
         End SyncLock
         If records.Count = 0 Then Return {Reply(req, "04", "Error:  No Warrant Documents found for criteria selected.")}
@@ -91,10 +91,6 @@ Public Module Documents
     Private Function ShowDate(value As String) As String
         If Trim(value) = "" Then Return Space(10)
         Return value.Substring(4, 2) & "/" & value.Substring(6, 2) & "/" & value.Substring(0, 4)
-    End Function
-
-    Private Function Field(value As String, width As Integer) As String
-        Return If(value, "").PadRight(width).Substring(0, width)
     End Function
 
 End Module

@@ -2,7 +2,6 @@
 ' HRE/HRMFMN2 02/01, 03/01), the payroll master (H2 HRE/HRPPMN 04/30), PER_PAY by district and SSN or
 ' employee id (H3 HRE/HRSTT 10/02) and the employee search (H11 HRE/HRELSX 02/01), answered from
 ' data/employees*.txt and data/payrollmaster*.txt.
-Imports System.Globalization
 Imports System.Text
 Imports TELTANORSystem.Databases
 
@@ -90,7 +89,7 @@ Public Module Employees
             .FirstName = r("FirstName"), .MidInit = r("MidInit"), .PrefName = r("PrefName"), .Street = r("Street"), .City = r("City"),
             .State = r("State"), .ZipCode = r("ZipCode"), .AreaCode = Number(r("AreaCode")), .PhoneNo = Number(r("PhoneNo")),
             .WorkAreaCode = Number(r("WorkAreaCode")), .WorkPhoneNo = Number(r("WorkPhoneNo")), .WorkPhoneExt = r("WorkPhoneExt"),
-            .BirthDate = Day(r("BirthDate")), .Sex = r("Sex"), .HireDate = Day(r("HireDate")), .TermDate = Day(r("TermDate")),
+            .BirthDate = ToDate(r("BirthDate")), .Sex = r("Sex"), .HireDate = ToDate(r("HireDate")), .TermDate = ToDate(r("TermDate")),
             .TrNo = r("TermReason"), .OkToPay = If(r("Terminated") = "Y", "N", "Y"), .EmpType = r("EmpType"), .BuNo = r("BuNo")}
     End Function
 
@@ -116,18 +115,8 @@ Public Module Employees
         Return True
     End Function
 
-    Private Function Fixed(text As String, width As Integer) As String
-        Return If(text, "").PadRight(width).Substring(0, width)
-    End Function
-
     Private Function Number(text As String) As Integer
         Return If(Trim(text) = "", 0, CInt(text))
-    End Function
-
-    Private Function Day(text As String) As Date
-        Dim d As Date
-        Date.TryParseExact(Trim(text), "yyyyMMdd", CultureInfo.InvariantCulture, DateTimeStyles.None, d)
-        Return d
     End Function
 
 End Module

@@ -199,22 +199,15 @@ Public Module HandWarrants
     Public Function ToWarrant(row As Dictionary(Of String, String)) As GLDSYS.WARRANT
         Return New GLDSYS.WARRANT With {
             .No = row("No"), .DiNo = row("DiNo"), .YrNo = row("YrNo"), .Status = row("Status"), .Flag = row("Flag"),
-            .DatePaid = DateOf(row("DatePaid")), .DateStamp = DateOf(row("DateStamp")), .Desc = row("Desc"), .VeNo = row("VeNo"),
+            .DatePaid = ToDate(row("DatePaid")), .DateStamp = ToDate(row("DateStamp")), .Desc = row("Desc"), .VeNo = row("VeNo"),
             .Ssn = row("Ssn"), .Name = row("Name"), .Amount = Val(row("Amount")), .ReissueNo = row("ReissueNo"),
             .RefType = row("RefType"), .RefNo = row("RefNo"), .RefDi = row("RefDi"), .RefYr = row("RefYr"),
-            .ProcessDate = DateOf(row("ProcessDate")), .ProcessId = row("ProcessId"), .ProcessTime = CInt(Val(row("ProcessTime"))),
-            .AuditDate = DateOf(row("AuditDate")), .AuditId = row("AuditId"), .AuditTime = CInt(Val(row("AuditTime")))}
-    End Function
-
-    ''' <summary>yyyyMMdd text → date (blank = the empty date).</summary>
-    Private Function DateOf(text As String) As Date
-        Dim d As Date
-        Date.TryParseExact(Trim(text), "yyyyMMdd", CultureInfo.InvariantCulture, DateTimeStyles.None, d)
-        Return d
+            .ProcessDate = ToDate(row("ProcessDate")), .ProcessId = row("ProcessId"), .ProcessTime = CInt(Val(row("ProcessTime"))),
+            .AuditDate = ToDate(row("AuditDate")), .AuditId = row("AuditId"), .AuditTime = CInt(Val(row("AuditTime")))}
     End Function
 
     ''' <summary>Date → yyyyMMdd ("" for the empty date).</summary>
-    Private Function DateText(d As Date) As String
+    Friend Function DateText(d As Date) As String
         If d.Year <= 1900 Then Return ""
         Return d.ToString("yyyyMMdd", CultureInfo.InvariantCulture)
     End Function

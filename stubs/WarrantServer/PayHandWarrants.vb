@@ -311,9 +311,4 @@ Public Module PayHandWarrants
         Return value
     End Function
 
-    Private Function DateText(day As Date) As String
-        If day.Year <= 1900 Then Return ""
-        Return day.ToString("yyyyMMdd", CultureInfo.InvariantCulture)
-    End Function
-
 End Module

@@ -60,7 +60,7 @@ Public Module PayWarrants
         SyncLock DataStore.Lock
             For Each r In DataStore.Table("payaccounts").Where(Function(x) x("DiNo") = dist AndAlso x("YrNo") = fy AndAlso x("No") = no).OrderBy(Function(x) CInt(x("Seq")))
                 Dim line As New GLDSYS.PAY_ACCOUNTS With {.Acctclass = r("Acctclass"), .Amount = Money(r("Amount")), .LiabFlag = r("LiabFlag"),
-                                                           .DatePaid = Day(r("DatePaid")), .ActualDatePaid = Day(r("ActualDatePaid")), .DateUsed = Day(r("DateUsed"))}
+                                                           .DatePaid = ToDate(r("DatePaid")), .ActualDatePaid = ToDate(r("ActualDatePaid")), .DateUsed = ToDate(r("DateUsed"))}
                 records.Add(line.AsString(conn.ServerDataType))
             Next
         End SyncLock
@@ -115,18 +115,11 @@ Public Module PayWarrants
     ''' <summary>The WARRANT record of a warrants row.</summary>
     Private Function BuildWarrant(r As Dictionary(Of String, String)) As GLDSYS.WARRANT
         Return New GLDSYS.WARRANT With {.No = r("No"), .DiNo = r("DiNo"), .YrNo = r("YrNo"), .Status = r("Status"), .Flag = r("Flag"),
-            .DatePaid = Day(r("DatePaid")), .DateStamp = Day(r("DateStamp")), .Desc = r("Desc"), .VeNo = r("VeNo"), .Ssn = r("Ssn"),
+            .DatePaid = ToDate(r("DatePaid")), .DateStamp = ToDate(r("DateStamp")), .Desc = r("Desc"), .VeNo = r("VeNo"), .Ssn = r("Ssn"),
             .Name = r("Name"), .Amount = Money(r("Amount")), .ReissueNo = r("ReissueNo"), .RefType = r("RefType"), .RefNo = r("RefNo"),
-            .RefDi = r("RefDi"), .RefYr = r("RefYr"), .ProcessDate = Day(r("ProcessDate")), .ProcessId = r("ProcessId"),
-            .ProcessTime = If(r("ProcessTime") = "", 0, CInt(r("ProcessTime"))), .AuditDate = Day(r("AuditDate")), .AuditId = r("AuditId"),
+            .RefDi = r("RefDi"), .RefYr = r("RefYr"), .ProcessDate = ToDate(r("ProcessDate")), .ProcessId = r("ProcessId"),
+            .ProcessTime = If(r("ProcessTime") = "", 0, CInt(r("ProcessTime"))), .AuditDate = ToDate(r("AuditDate")), .AuditId = r("AuditId"),
             .AuditTime = If(r("AuditTime") = "", 0, CInt(r("AuditTime")))}
-    End Function
-
-    ''' <summary>yyyyMMdd (or blank) → Date (blank → the default "no date").</summary>
-    Private Function Day(text As String) As Date
-        Dim d As Date
-        Date.TryParseExact(Trim(text), "yyyyMMdd", CultureInfo.InvariantCulture, DateTimeStyles.None, d)
-        Return d
     End Function
 
     ''' <summary>"125.50" → 125.5 (blank → 0).</summary>

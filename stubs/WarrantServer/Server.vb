@@ -125,8 +125,6 @@ Public Class ServerHost
     Private Shared _handlers As Dictionary(Of String, MethodInfo)
 
     Private ReadOnly _listener As TcpListener
-    Private ReadOnly _clients As New List(Of TcpClient)
-    Private _stopped As Boolean
 
     Private Sub New(listener As TcpListener)
         _listener = listener
@@ -158,18 +156,6 @@ Public Class ServerHost
         End Get
     End Property
 
-    ''' <summary>Stops listening and closes every connection.</summary>
-    Public Sub [Stop]()
-        _stopped = True
-        _listener.Stop()
-        SyncLock _clients
-            For Each c As TcpClient In _clients
-                c.Close()
-            Next
-            _clients.Clear()
-        End SyncLock
-    End Sub
-
     Private Shared Sub FindHandlers()
         If _handlers IsNot Nothing Then Return
         Dim found As New Dictionary(Of String, MethodInfo)(StringComparer.OrdinalIgnoreCase)
@@ -184,19 +170,16 @@ Public Class ServerHost
     End Sub
 
     Private Sub AcceptLoop()
-        While Not _stopped
+        Do
             Dim client As TcpClient
             Try
                 client = _listener.AcceptTcpClient()
             Catch ex As Exception
                 Return
             End Try
-            SyncLock _clients
-                _clients.Add(client)
-            End SyncLock
             Dim worker As New Thread(Sub() Serve(client)) With {.IsBackground = True, .Name = "connection"}
             worker.Start()
-        End While
+        Loop
     End Sub
 
     Private Sub Serve(client As TcpClient)
@@ -234,9 +217,6 @@ Public Class ServerHost
             Console.Error.WriteLine("Connection of " & conn.UserName & " ended: " & ex.ToString())
         Finally
             client.Close()
-            SyncLock _clients
-                _clients.Remove(client)
-            End SyncLock
         End Try
     End Sub
 

@@ -41,8 +41,8 @@ Public Module Vendors
         Dim records As New List(Of String)
         SyncLock DataStore.Lock
             For Each r In DataStore.Table("vendoraddresses").Where(Function(x) x("DiNo") = Xds.Dist2(data.Substring(0, 2)) AndAlso x("VeNo") = data.Substring(2, 6) AndAlso (addrNo = "" OrElse x("AddrNo") = addrNo))
-                records.Add(r("DiNo") & r("VeNo") & r("AddrNo") & Cell(r("Name"), 30) & Cell(r("Addr1"), 30) & Cell(r("Addr2"), 30) & Cell(r("Addr3"), 30) &
-                            Cell(r("City"), 18) & Cell(r("State"), 2) & Cell(r("Zip"), 10) & Cell(r("Comment"), 50) & Cell(r("Type"), 2) & Space(50) &
+                records.Add(r("DiNo") & r("VeNo") & r("AddrNo") & Fixed(r("Name"), 30) & Fixed(r("Addr1"), 30) & Fixed(r("Addr2"), 30) & Fixed(r("Addr3"), 30) &
+                            Fixed(r("City"), 18) & Fixed(r("State"), 2) & Fixed(r("Zip"), 10) & Fixed(r("Comment"), 50) & Fixed(r("Type"), 2) & Space(50) &
                             Space(8) & Space(4) & "00000000")
             Next
         End SyncLock
@@ -60,8 +60,8 @@ Public Module Vendors
         SyncLock DataStore.Lock
             Dim row = DataStore.Table("holdmessages").FirstOrDefault(Function(r) r("DiNo") = Xds.Dist2(data.Substring(0, 2)) AndAlso r("YrNo") = data.Substring(2, 2))
             If row Is Nothing Then Return {Reply(req, "04", "No vendor hold messages for district " & data.Substring(0, 2))}
-            Dim info As String = row("DiNo") & row("YrNo") & Cell(row("Security"), 31) & Cell(row("Codes1099"), 18) & Cell(row("DefaultMessage"), 30) &
-                String.Concat(row("Messages").Split(";"c).Concat(Enumerable.Repeat("", 10)).Take(10).Select(Function(m) Cell(m, 30))) & Space(24)
+            Dim info As String = row("DiNo") & row("YrNo") & Fixed(row("Security"), 31) & Fixed(row("Codes1099"), 18) & Fixed(row("DefaultMessage"), 30) &
+                String.Concat(row("Messages").Split(";"c).Concat(Enumerable.Repeat("", 10)).Take(10).Select(Function(m) Fixed(m, 30))) & Space(24)
             Return {Reply(req, "00", info)}
         End SyncLock
     End Function
@@ -123,11 +123,6 @@ Public Module Vendors
     Private Function FindVendor(dist As String, vendorNo As String) As Dictionary(Of String, String)
         Dim no As String = Trim(vendorNo).PadLeft(6, "0"c)
         Return DataStore.Table("vendors").FirstOrDefault(Function(r) r("DiNo") = Xds.Dist2(dist) AndAlso r("No") = no)
-    End Function
-
-    ''' <summary>Text cut or space-filled to width.</summary>
-    Private Function Cell(text As String, width As Integer) As String
-        Return If(text, "").PadRight(width).Substring(0, width)
     End Function
 
 End Module

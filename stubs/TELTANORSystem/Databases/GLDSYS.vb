@@ -255,10 +255,6 @@ Namespace TELTANORSystem.Databases.GLDSYS
             Return New PROGRAM_OPTION(record)
         End Function
 
-        Public Shared Function GetSize(serverDataType As String) As Integer
-            Return SizeOf(GetType(PROGRAM_OPTION))
-        End Function
-
         Public Property DiNo As String
         Public Property ProgramName As String
         Public Property Data As String
@@ -331,10 +327,6 @@ Namespace TELTANORSystem.Databases.GLDSYS
 
         Public Function FromString(record As String, serverDataType As String) As M_FIELD_MASTER
             Return New M_FIELD_MASTER(record)
-        End Function
-
-        Public Shared Function GetSize(serverDataType As String) As Integer
-            Return SizeOf(GetType(M_FIELD_MASTER))
         End Function
 
         Public Property FieldId As String

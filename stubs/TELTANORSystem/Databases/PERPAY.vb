@@ -30,10 +30,6 @@ Namespace TELTANORSystem.Databases.PERPAY
             Return New PER_PAY(record)
         End Function
 
-        Public Shared Function GetSize(serverDataType As String) As Integer
-            Return SizeOf(GetType(PER_PAY))
-        End Function
-
         Public Property DiSsn As String
         Public Property Ssn As Integer
         Public Property EmpNo As String
@@ -107,10 +103,6 @@ Namespace TELTANORSystem.Databases.PERPAY
             Return New M_PAYROLL_MASTER(record)
         End Function
 
-        Public Shared Function GetSize(serverDataType As String) As Integer
-            Return SizeOf(GetType(M_PAYROLL_MASTER))
-        End Function
-
         Public Property PpmSsn As Integer
     End Class
 
@@ -127,14 +119,6 @@ Namespace TELTANORSystem.Databases.PERPAY
         Public Sub New(record As String)
             MyBase.New(record)
         End Sub
-
-        Public Function FromString(record As String, serverDataType As String) As M_PAY_TYPE
-            Return New M_PAY_TYPE(record)
-        End Function
-
-        Public Shared Function GetSize(serverDataType As String) As Integer
-            Return SizeOf(GetType(M_PAY_TYPE))
-        End Function
 
         Public Property Code As String
         Public Property Name As String
@@ -161,10 +145,6 @@ Namespace TELTANORSystem.Databases.PERPAY
 
         Public Function FromString(record As String, serverDataType As String) As M_EMP_PP_EX
             Return New M_EMP_PP_EX(record)
-        End Function
-
-        Public Shared Function GetSize(serverDataType As String) As Integer
-            Return SizeOf(GetType(M_EMP_PP_EX))
         End Function
 
         Public Property AddtlAreaCode As Integer
@@ -197,10 +177,6 @@ Namespace TELTANORSystem.Databases.PERPAY
             Return New M_EMP_EMER_DATA(record)
         End Function
 
-        Public Shared Function GetSize(serverDataType As String) As Integer
-            Return SizeOf(GetType(M_EMP_EMER_DATA))
-        End Function
-
         Public Property Ssn As Integer
         Public Property ImmunizeCodes As String()
         Public Property ImmuDates As Date()
@@ -222,10 +198,6 @@ Namespace TELTANORSystem.Databases.PERPAY
             Return New M_PAY_SCHEDULE(record)
         End Function
 
-        Public Shared Function GetSize(serverDataType As String) As Integer
-            Return SizeOf(GetType(M_PAY_SCHEDULE))
-        End Function
-
         Public Property MpsDiNo As String
         Public Property MpsClass As String
         Public Property MpsPaySched As String
@@ -245,10 +217,6 @@ Namespace TELTANORSystem.Databases.PERPAY
 
         Public Function FromString(record As String, serverDataType As String) As M_PAY_CODE
             Return New M_PAY_CODE(record)
-        End Function
-
-        Public Shared Function GetSize(serverDataType As String) As Integer
-            Return SizeOf(GetType(M_PAY_CODE))
         End Function
 
         Public Property Code As String

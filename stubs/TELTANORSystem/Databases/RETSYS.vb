@@ -22,10 +22,6 @@ Namespace TELTANORSystem.Databases.RETSYS
             Return New M_TRANS_CTL(record)
         End Function
 
-        Public Shared Function GetSize(serverDataType As String) As Integer
-            Return SizeOf(GetType(M_TRANS_CTL))
-        End Function
-
         Public Property MtcYear As Integer
         Public Property MtcMonth As Integer
         Public Property MtcSystem As String

@@ -12,7 +12,6 @@ Namespace TELTANORSystem.TELTANORNetBase
         Public MustOverride Sub OnReply(sender As Object, ByRef MH As TELTANORSocketProxy.MessageHeaderNET, strInfo As String, records As String(), isLast As Boolean)
         ''' <summary>The server could not be reached or did not answer.</summary>
         Public MustOverride Sub OnServerTimeout(sender As Object)
-        Public MustOverride Sub OnErrorInfo(sender As Object, errorNumber As Integer, info As String)
     End Class
 
     ''' <summary>

@@ -9,11 +9,8 @@ Namespace TELTANORSystem.TELTANORNetBase
     ''' </summary>
     Public Class SerializedObjectSaver
 
-        Private ReadOnly _socket As TELTANORSocketProxy
-
-        ''' <summary>The socket is kept for the caller's sake; the object travels over the XDS connection.</summary>
+        ''' <summary>The socket is not needed: the object travels over the XDS connection.</summary>
         Public Sub New(socket As TELTANORSocketProxy)
-            _socket = socket
         End Sub
 
         ''' <summary>The saved text, or "" when nothing was saved under key.</summary>

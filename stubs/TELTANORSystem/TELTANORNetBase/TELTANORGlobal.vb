@@ -14,25 +14,20 @@ Namespace TELTANORSystem.TELTANORNetBase
         ''' <summary>System-wide write permission; the stand-in never withdraws it.</summary>
         Public GlobalWriteAccess As Boolean = True
 
-        Private _mainForm As Form
-        Private _terminator As Object
         Private _socketCallBack As SocketCallBackBase
         Private _xdsCallBack As XDSCallBackBase
-        Private _serverTimerCallBack As ServerTimerCallBackBase
-        Private _serverStatusCallBack As ServerStatusCallBackBase
         Private _progressWindow As ProgressWindow
         Private _statusWindow As StatusWindow
         Private _icon As Icon
 
 #Region " Registration "
 
+        ''' <summary>The stand-in keeps nothing of the main form.</summary>
         Public Sub RegisterMainForm(mainForm As Form)
-            _mainForm = mainForm
         End Sub
 
-        ''' <summary>The form (or data form) that ends the program when it closes.</summary>
+        ''' <summary>The form (or data form) that ends the program when it closes; the stand-in keeps nothing.</summary>
         Public Sub RegisterTerminator(terminator As Object)
-            _terminator = terminator
         End Sub
 
         ''' <summary>The callback the next socket set up by TELTANORStartup.SetupComms reports to.</summary>
@@ -45,12 +40,12 @@ Namespace TELTANORSystem.TELTANORNetBase
             _xdsCallBack = callBack
         End Sub
 
+        ''' <summary>The stand-in raises nothing on this callback, so it keeps nothing.</summary>
         Public Sub RegisterServerTimerCallBack(callBack As ServerTimerCallBackBase)
-            _serverTimerCallBack = callBack
         End Sub
 
+        ''' <summary>The stand-in raises nothing on this callback, so it keeps nothing.</summary>
         Public Sub RegisterClientServerStatusCallBack(callBack As ServerStatusCallBackBase)
-            _serverStatusCallBack = callBack
         End Sub
 
         Friend ReadOnly Property SocketCallBack As SocketCallBackBase

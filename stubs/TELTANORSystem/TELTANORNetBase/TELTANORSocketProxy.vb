@@ -25,8 +25,6 @@ Namespace TELTANORSystem.TELTANORNetBase
         ''' <summary>State of a request, passed along with each reply.</summary>
         Public Enum ServerRequestStatus
             Pending = 0
-            Completed = 1
-            TimedOut = 2
         End Enum
 
         ''' <summary>How long SendCommand waits for the server before it reports a timeout.</summary>

@@ -11,7 +11,6 @@ Namespace TELTANORSystem.TELTANORNetBase
     ''' </summary>
     Public Class TELTANORStatusStripManager
 
-        Private ReadOnly _Owner As Form
         Private ReadOnly _UpperStatusStrip As New StatusStrip
         Private ReadOnly _LowerStatusStrip As New StatusStrip
         Private ReadOnly _MessagePanel As New ToolStripStatusLabel
@@ -27,7 +26,6 @@ Namespace TELTANORSystem.TELTANORNetBase
         ''' earlier manager of the same form are taken off first.
         ''' </summary>
         Public Sub New(owner As Form)
-            _Owner = owner
             For Each old As StatusStrip In owner.Controls.OfType(Of StatusStrip)().Where(Function(s) TypeOf s.Tag Is TELTANORStatusStripManager).ToList()
                 owner.Controls.Remove(old)
             Next
