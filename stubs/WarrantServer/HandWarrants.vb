@@ -49,7 +49,7 @@ Public Module HandWarrants
                 If fromNo <> "" AndAlso (Val(row("No")) < Val(fromNo) OrElse Val(row("No")) > Val(toNo)) Then Continue For
                 If dateFrom <> "" AndAlso (row("DatePaid") < dateFrom OrElse row("DatePaid") > dateTo) Then Continue For
                 If status <> "" AndAlso status <> "A" AndAlso row("Status") <> status Then Continue For
-                records.Add(ToWarrant(row).AsString(conn.ServerDataType))
+                records.Add(WarrantOf(row).AsString(conn.ServerDataType))
             Next
         End SyncLock
         Dim progress As ServerReply = Reply(req, "05", "Searching " & type & " hand warrants ...")
@@ -193,17 +193,6 @@ Public Module HandWarrants
             If row Is Nothing Then Return {Reply(req, "04", "Pseudo code " & code & " not found")}
             Return {Reply(req, "00", data.Substring(0, 16).PadRight(24) & row("AcctClass"))}
         End SyncLock
-    End Function
-
-    ''' <summary>The WARRANT record of a warrants row.</summary>
-    Public Function ToWarrant(row As Dictionary(Of String, String)) As GLDSYS.WARRANT
-        Return New GLDSYS.WARRANT With {
-            .No = row("No"), .DiNo = row("DiNo"), .YrNo = row("YrNo"), .Status = row("Status"), .Flag = row("Flag"),
-            .DatePaid = ToDate(row("DatePaid")), .DateStamp = ToDate(row("DateStamp")), .Desc = row("Desc"), .VeNo = row("VeNo"),
-            .Ssn = row("Ssn"), .Name = row("Name"), .Amount = Val(row("Amount")), .ReissueNo = row("ReissueNo"),
-            .RefType = row("RefType"), .RefNo = row("RefNo"), .RefDi = row("RefDi"), .RefYr = row("RefYr"),
-            .ProcessDate = ToDate(row("ProcessDate")), .ProcessId = row("ProcessId"), .ProcessTime = CInt(Val(row("ProcessTime"))),
-            .AuditDate = ToDate(row("AuditDate")), .AuditId = row("AuditId"), .AuditTime = CInt(Val(row("AuditTime")))}
     End Function
 
     ''' <summary>Date → yyyyMMdd ("" for the empty date).</summary>

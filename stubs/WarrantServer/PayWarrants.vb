@@ -104,22 +104,12 @@ Public Module PayWarrants
                 If numFrom <> "" AndAlso (r("No") < numFrom.PadLeft(8, "0"c) OrElse r("No") > numTo.PadLeft(8, "0"c)) Then Continue For
                 If dateFrom <> "" AndAlso (r("DatePaid") < dateFrom OrElse r("DatePaid") > dateTo) Then Continue For
                 If status <> "A" AndAlso status.Trim() <> "" AndAlso r("Status") <> status Then Continue For
-                records.Add(BuildWarrant(r).AsString(conn.ServerDataType) & If(r("PeriodEnd") = "", Space(8), r("PeriodEnd")) &
+                records.Add(WarrantOf(r).AsString(conn.ServerDataType) & If(r("PeriodEnd") = "", Space(8), r("PeriodEnd")) &
                             If(r("CancelPending") = "Y", "Y", " ") & If(r("ReissuePending") = "Y", "Y", " "))
             Next
         End SyncLock
         If records.Count = 0 Then Return {Reply(req, "04", "No warrant records found")}
         Return {Reply(req, "03", "", records)}
-    End Function
-
-    ''' <summary>The WARRANT record of a warrants row.</summary>
-    Private Function BuildWarrant(r As Dictionary(Of String, String)) As GLDSYS.WARRANT
-        Return New GLDSYS.WARRANT With {.No = r("No"), .DiNo = r("DiNo"), .YrNo = r("YrNo"), .Status = r("Status"), .Flag = r("Flag"),
-            .DatePaid = ToDate(r("DatePaid")), .DateStamp = ToDate(r("DateStamp")), .Desc = r("Desc"), .VeNo = r("VeNo"), .Ssn = r("Ssn"),
-            .Name = r("Name"), .Amount = Money(r("Amount")), .ReissueNo = r("ReissueNo"), .RefType = r("RefType"), .RefNo = r("RefNo"),
-            .RefDi = r("RefDi"), .RefYr = r("RefYr"), .ProcessDate = ToDate(r("ProcessDate")), .ProcessId = r("ProcessId"),
-            .ProcessTime = If(r("ProcessTime") = "", 0, CInt(r("ProcessTime"))), .AuditDate = ToDate(r("AuditDate")), .AuditId = r("AuditId"),
-            .AuditTime = If(r("AuditTime") = "", 0, CInt(r("AuditTime")))}
     End Function
 
     ''' <summary>"125.50" → 125.5 (blank → 0).</summary>
