@@ -16,5 +16,7 @@ server=$!
 trap 'kill $server 2>/dev/null; rm -f "$log"' EXIT
 until grep -q '^listening' "$log"; do sleep 0.2; done
 port=$(awk '/^listening/ {print $2}' "$log")
-mono src/bin/Debug/net48/NORVELOR.exe PORT=$port SID=1 HOST=127.0.0.1 \
-    USER=${NORVELOR_USER:-CLERK} DI=${NORVELOR_DI:-05} YR=${NORVELOR_YR:-26} "$@"
+keys=(PORT=$port SID=1 HOST=127.0.0.1 USER=${NORVELOR_USER:-CLERK} DI=${NORVELOR_DI:-05} YR=${NORVELOR_YR:-26})
+# An argument with a comma switches the program to the comma-delimited form: the keys follow it.
+case "$*" in *,*) keys=("${keys[@]/%/,}") ;; esac
+mono src/bin/Debug/net48/NORVELOR.exe "${keys[@]}" "$@"

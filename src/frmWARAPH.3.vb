@@ -353,6 +353,8 @@ Partial Public Class frmWARAPH
         txtVendorNo.Clear()
         txtWarrantNo.Clear()
         txtTotalPayment.Clear()
+        txtActionDesc.Clear()
+        txtActionDate.Clear()
 
         grdDetails.Rows.Clear()
         qdpDatePaid.ClearDate()

@@ -358,6 +358,8 @@ Partial Public Class frmWARAPH
 				lnNumEntries += 1
 			End If
 		Next
+		' A line whose account is not valid leaves _tempAccountsRecords Nothing, so nothing is saved.
+		If lnNumEntries < myAccounts.Length Then Return
 		_tempAccountsRecords = myAccounts
 
 	End Sub

@@ -112,6 +112,32 @@ Public Class HandWarrantTests
 
             SetLine(form, 0, "0100000111010004300001", "$ 0.00")
             Assert.Equal("An amount is required in line 1", Validate(form))
+
+            ' An inactive account beside a valid line saves nothing.
+            SetLine(form, 0, "0100000111010004300001", "$ 400.00")
+            form.grdDetails.AddRow()
+            SetLine(form, 1, "0165000500111104400001", "$ 10.00")
+            Assert.Equal("At least one valid account line is required", Validate(form))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AccountCellChecksTheAccountTypedInIt()
+        Using form As frmWARAPH = NewAddForm()
+            form.Show()
+            Dim grid = form.grdDetails
+            ' An inactive account typed over the valid one holds the cell with the account's message.
+            grid.Focus()
+            grid.CurrentCell = grid.Rows(0).Cells("colAcctNumber")
+            grid.BeginEdit(True)
+            grid.EditingControl.Text = form.qacAccount.FormatAcct("0165000500111104400001")
+            grid.CurrentCell = grid.Rows(0).Cells("colPayment")
+            Assert.Equal("colAcctNumber", grid.CurrentCell.OwningColumn.Name)
+            Assert.StartsWith("Account in Line 1 is not valid:", form.SSManager.MessagePanel.Text)
+            ' A valid one typed over it lets the cell go.
+            grid.EditingControl.Text = form.qacAccount.FormatAcct("0100000111010004200001")
+            grid.CurrentCell = grid.Rows(0).Cells("colPayment")
+            Assert.Equal(form.qacAccount.FormatAcct("0100000111010004200001"), grid.GetCellValue("colAcctNumber", 0))
         End Using
     End Sub
 

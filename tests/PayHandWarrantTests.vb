@@ -140,9 +140,28 @@ Public Class PayHandWarrantTests
         End Using
 
         ' A district/year without WARPYH set-up is refused with the reason Neww shows.
-        Dim refused = WarrantManager.InitializeWarrants(EntryPoint._MySocketProxy, "12", "26")
+        Dim refused = WarrantManager.InitializeWarrants(EntryPoint._MySocketProxy, "12", "25")
         Assert.False(refused.Valid)
-        Assert.Equal("Payroll hand warrants are not set up for district 12 fiscal year 26", refused.ErrMsg)
+        Assert.Equal("Payroll hand warrants are not set up for district 12 fiscal year 25", refused.ErrMsg)
+    End Sub
+
+    <Fact>
+    Public Sub EmployeeChecksInTheModalFormLeaveNoProgressWindowOpen()
+        Using form As frmWARPYH = NewAddForm()
+            form.Hide()
+            Dim leftOpen As New List(Of String)
+            ' Ten SSN checks while the form runs modal, as the search control's Add opens it.
+            form.BeginInvoke(Sub()
+                                 For i As Integer = 1 To 10
+                                     form.mskSSN.Text = If(i Mod 2 = 1, "555019999", "555010005")
+                                     Validating(form, "mskSSN_Validating")
+                                 Next
+                                 leftOpen.AddRange(Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).Where(Function(f) f.Visible AndAlso f.Text = "Warrants").Select(Function(f) f.Controls(0).Text))
+                                 form.DialogResult = Windows.Forms.DialogResult.Cancel
+                             End Sub)
+            form.ShowDialog()
+            Assert.Empty(leftOpen)
+        End Using
     End Sub
 
     <Fact>

@@ -63,6 +63,21 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub WAR400FormSendsEmptyDateBoxesAsBlanks()
+        Using war400 As New frmWAR400(Nothing, New ReportRequest With {.RepName = "WAR400"})
+            war400.qdtStartDate.Value = #11/1/2026#
+            war400.qdtEndDate.Value = #11/30/2026#
+            war400.qdtDatePaidFrom.ClearDate()
+            war400.qdtDatePaidTo.ClearDate()
+            Assert.True(war400.SaveData(), StatusOf(war400))
+            Dim script As String = war400.CurrReportRequestResponse.JobScriptInfo.ToString()
+            Assert.Contains("!SETVAR ENTEREDFROM ""110126""", script)
+            Assert.Contains("!SETVAR PAIDFROM ""      """, script)
+            Assert.Contains("!SETVAR PAIDTO ""      """, script)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ServerRefusesAReversedRangeAndAnUnknownDistrict()
         Dim reversed = RequestWAR400("REVERSED", #11/30/2026#, #11/1/2026#)
         Assert.False(reversed.IsOK)

@@ -117,7 +117,7 @@ Public Module Reports
         Return replies
     End Function
 
-    ''' <summary>The job script: the common parameters, then each report field that is not blank.</summary>
+    ''' <summary>The job script: the common parameters, then each report field (a blank one as its spaces).</summary>
     Private Function BuildScript(job As ReportJob, dist As String, fy As String, site As String, stream As String, values As List(Of KeyValuePair(Of String, String))) As List(Of String)
         Dim script As New List(Of String) From {
             "!JOB " & job.RepName & "," & If(job.UserName, "") & ".QFINANCE;JOBQ=JOBWAR  #J" & job.Number,
@@ -126,7 +126,7 @@ Public Module Reports
             "!SETVAR FY """ & fy & """",
             "!SETVAR SITE """ & site & """"}
         For Each kv In values
-            If Trim(kv.Value) <> "" Then script.Add("!SETVAR " & kv.Key & " """ & Trim(kv.Value) & """")
+            script.Add("!SETVAR " & kv.Key & " """ & If(Trim(kv.Value) = "", kv.Value, Trim(kv.Value)) & """")
         Next
         script.Add("!STREAM " & stream)
         script.Add("!RUN " & job.RepName & ".PUB.QFINANCE")

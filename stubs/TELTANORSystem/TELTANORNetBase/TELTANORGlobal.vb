@@ -159,8 +159,9 @@ Namespace TELTANORSystem.TELTANORNetBase
             _progressWindow.Display(caption, message, percent)
         End Sub
 
+        ''' <summary>Removes the progress window; disposed, not closed, as Mono refuses to close it while a modal form runs.</summary>
         Public Sub CloseProgress()
-            If _progressWindow IsNot Nothing AndAlso Not _progressWindow.IsDisposed Then _progressWindow.Close()
+            If _progressWindow IsNot Nothing AndAlso Not _progressWindow.IsDisposed Then _progressWindow.Dispose()
             _progressWindow = Nothing
         End Sub
 

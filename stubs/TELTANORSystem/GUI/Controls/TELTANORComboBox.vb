@@ -26,6 +26,27 @@ Namespace TELTANORSystem.GUI.Controls
         Public Property GrowToFit As TELTANORControlGrowToFitSpecs
         Public Property IsMasterFile As Boolean
 
+        ''' <summary>
+        ''' A value set on a bound list is looked up through the list's own Find, as the .NET list
+        ''' control does (a DataTable compares strings without their trailing spaces); Mono's list
+        ''' control compares with Equals.
+        ''' </summary>
+        Public Shadows Property SelectedValue As Object
+            Get
+                Return MyBase.SelectedValue
+            End Get
+            Set(value As Object)
+                Dim list As ComponentModel.IBindingList = TryCast(If(TryCast(DataSource, ComponentModel.IListSource)?.GetList(), DataSource), ComponentModel.IBindingList)
+                Dim valueProperty As ComponentModel.PropertyDescriptor = Nothing
+                If list IsNot Nothing AndAlso value IsNot Nothing AndAlso ValueMember <> "" Then valueProperty = ListBindingHelper.GetListItemProperties(list).Find(ValueMember, True)
+                If valueProperty Is Nothing Then
+                    MyBase.SelectedValue = value
+                Else
+                    SelectedIndex = list.Find(valueProperty, value)
+                End If
+            End Set
+        End Property
+
         Public Property Editable As Boolean
             Get
                 Return _Editable

@@ -13,7 +13,7 @@ Namespace TELTANORSystem.GUI.Controls
         Inherits DateTimePicker
 
         ''' <summary>The "no date" value.</summary>
-        Public Shared ReadOnly ZERO_DATE As Date = New Date(1900, 1, 1)
+        Public Shared ReadOnly ZERO_DATE As Date = New Date(1899, 12, 31)
 
         Private Const DATE_FORMAT As String = "MM/dd/yyyy"
         Private ReadOnly _MaskedTB As New MaskedTextBox

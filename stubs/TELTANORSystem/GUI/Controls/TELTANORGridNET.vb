@@ -253,12 +253,13 @@ Namespace TELTANORSystem.GUI.Controls
 
         ''' <summary>
         ''' Ends the edit of the current cell. Called while that cell is being validated (from a
-        ''' CellValidating handler) it returns False at once, as the .NET grid does, instead of
-        ''' validating the cell again without end.
+        ''' CellValidating handler) it puts the edited text into the cell, so the handler checks
+        ''' what was typed, and does not validate the cell again.
         ''' </summary>
         Public Shadows Function EndEdit() As Boolean
-            If _ValidatingCell Then Return False
-            Return MyBase.EndEdit()
+            If Not _ValidatingCell Then Return MyBase.EndEdit()
+            If IsCurrentCellInEditMode Then CurrentCell.Value = CurrentCell.ParseFormattedValue(CurrentCell.EditedFormattedValue, CurrentCell.InheritedStyle, Nothing, Nothing)
+            Return True
         End Function
 
         ''' <summary>

@@ -86,6 +86,17 @@ Namespace TELTANORSystem.GUI.Controls
             End Set
         End Property
 
+        ''' <summary>A box whose ContentSpec names numbers takes typed digits only; control keys pass.</summary>
+        Protected Overrides Sub OnKeyPress(e As KeyPressEventArgs)
+            MyBase.OnKeyPress(e)
+            Select Case ContentSpec
+                Case TELTANORTextSpec.AllNumbers, TELTANORTextSpec.CHAR_NUMERIC, TELTANORTextSpec.Integer, TELTANORTextSpec.Number,
+                     TELTANORTextSpec.NumbersOnlyNoDecimalPoint, TELTANORTextSpec.Numeric_Only, TELTANORTextSpec.qrtNumeric,
+                     TELTANORTextSpec.qtsAllNumbers, TELTANORTextSpec.qZeroFilledNumericTextBox
+                    If Not Char.IsDigit(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) Then e.Handled = True
+            End Select
+        End Sub
+
     End Class
 
 End Namespace
