@@ -11,7 +11,7 @@ Namespace TELTANORSystem.Databases.GLDSYS
         "Name:30 Amount:13 ReissueNo:8 RefType:2 RefNo:6 RefDi:2 RefYr:2 ProcessDate:8 " &
         "ProcessId:4 ProcessTime:8 AuditDate:8 AuditId:4 AuditTime:8")>
     Public Class WARRANT
-        Inherits RecordBase
+        Inherits RecordBase(Of WARRANT)
 
         Public Sub New()
         End Sub
@@ -19,14 +19,6 @@ Namespace TELTANORSystem.Databases.GLDSYS
         Public Sub New(record As String)
             MyBase.New(record)
         End Sub
-
-        Public Function FromString(record As String, serverDataType As String) As WARRANT
-            Return New WARRANT(record)
-        End Function
-
-        Public Shared Function GetSize(serverDataType As String) As Integer
-            Return SizeOf(GetType(WARRANT))
-        End Function
 
         Public Property No As String
         Public Property DiNo As String
@@ -62,7 +54,7 @@ Namespace TELTANORSystem.Databases.GLDSYS
     <RecordLayout("No:2Z YrNo:2Z GlDiNo:2Z Name:30 AcctTitle:50 AcctclassLen:2 AcNoFields:2 ObjectLoc:2 " &
         "AcFieldId:4*16 AcFieldLen:2*16 AcFieldStart:2*16 AcFieldDelim:1*16 AcFieldType:1*16")>
     Public Class DISTRICT
-        Inherits RecordBase
+        Inherits RecordBase(Of DISTRICT)
 
         Public Sub New()
         End Sub
@@ -70,14 +62,6 @@ Namespace TELTANORSystem.Databases.GLDSYS
         Public Sub New(record As String)
             MyBase.New(record)
         End Sub
-
-        Public Function FromString(record As String, serverDataType As String) As DISTRICT
-            Return New DISTRICT(record)
-        End Function
-
-        Public Shared Function GetSize(serverDataType As String) As Integer
-            Return SizeOf(GetType(DISTRICT))
-        End Function
 
         Public Property No As String
         Public Property YrNo As String
@@ -97,7 +81,7 @@ Namespace TELTANORSystem.Databases.GLDSYS
     ''' <summary>An account line of a PAY warrant. 88 characters.</summary>
     <RecordLayout("Amount:13 Acctclass:50 LiabFlag:1 DatePaid:8 ActualDatePaid:8 DateUsed:8")>
     Public Class PAY_ACCOUNTS
-        Inherits RecordBase
+        Inherits RecordBase(Of PAY_ACCOUNTS)
 
         Public Sub New()
         End Sub
@@ -105,14 +89,6 @@ Namespace TELTANORSystem.Databases.GLDSYS
         Public Sub New(record As String)
             MyBase.New(record)
         End Sub
-
-        Public Function FromString(record As String, serverDataType As String) As PAY_ACCOUNTS
-            Return New PAY_ACCOUNTS(record)
-        End Function
-
-        Public Shared Function GetSize(serverDataType As String) As Integer
-            Return SizeOf(GetType(PAY_ACCOUNTS))
-        End Function
 
         Public Property Amount As Double
         Public Property Acctclass As String
@@ -129,7 +105,7 @@ Namespace TELTANORSystem.Databases.GLDSYS
     <RecordLayout("Amount:13 RefType:2 RefNo:6 Acctclass:50 InvNo:30 DatePaid:8 LiabFlag:1 UtFlag:1 " &
         "Aa1099Flag:1")>
     Public Class APY_ACCOUNTS
-        Inherits RecordBase
+        Inherits RecordBase(Of APY_ACCOUNTS)
 
         Public Sub New()
         End Sub
@@ -137,14 +113,6 @@ Namespace TELTANORSystem.Databases.GLDSYS
         Public Sub New(record As String)
             MyBase.New(record)
         End Sub
-
-        Public Function FromString(record As String, serverDataType As String) As APY_ACCOUNTS
-            Return New APY_ACCOUNTS(record)
-        End Function
-
-        Public Shared Function GetSize(serverDataType As String) As Integer
-            Return SizeOf(GetType(APY_ACCOUNTS))
-        End Function
 
         Public Property Amount As Double
         Public Property RefType As String
@@ -163,7 +131,7 @@ Namespace TELTANORSystem.Databases.GLDSYS
     ''' </summary>
     <RecordLayout("VeAddrNo:2Z VeAddr1:30 VeAddr2:30 VeAddr3:30 VeCity:18 VeState:2 VeZip:10")>
     Public Class D_WARRANT_ADDR
-        Inherits RecordBase
+        Inherits RecordBase(Of D_WARRANT_ADDR)
 
         Public Sub New()
         End Sub
@@ -171,14 +139,6 @@ Namespace TELTANORSystem.Databases.GLDSYS
         Public Sub New(record As String)
             MyBase.New(record)
         End Sub
-
-        Public Function FromString(record As String, serverDataType As String) As D_WARRANT_ADDR
-            Return New D_WARRANT_ADDR(record)
-        End Function
-
-        Public Shared Function GetSize(serverDataType As String) As Integer
-            Return SizeOf(GetType(D_WARRANT_ADDR))
-        End Function
 
         Public Property VeAddrNo As String
         Public Property VeAddr1 As String
@@ -197,7 +157,7 @@ Namespace TELTANORSystem.Databases.GLDSYS
         "Raddr2:30 Raddr3:30 Rcity:18 Rstate:2 Rzip:10 MsgFlag:1 UTaxRate:8.4*2 UTOb1:8 UTSo1:8 " &
         "UTOb2:8 UTSo2:8")>
     Public Class VENDOR
-        Inherits RecordBase
+        Inherits RecordBase(Of VENDOR)
 
         Public Sub New()
         End Sub
@@ -205,14 +165,6 @@ Namespace TELTANORSystem.Databases.GLDSYS
         Public Sub New(record As String)
             MyBase.New(record)
         End Sub
-
-        Public Function FromString(record As String, serverDataType As String) As VENDOR
-            Return New VENDOR(record)
-        End Function
-
-        Public Shared Function GetSize(serverDataType As String) As Integer
-            Return SizeOf(GetType(VENDOR))
-        End Function
 
         Public Property No As String
         Public Property Name As String
@@ -242,7 +194,7 @@ Namespace TELTANORSystem.Databases.GLDSYS
     ''' </summary>
     <RecordLayout("DiNo:2Z ProgramName:6 Data:80")>
     Public Class PROGRAM_OPTION
-        Inherits RecordBase
+        Inherits RecordBase(Of PROGRAM_OPTION)
 
         Public Sub New()
         End Sub
@@ -250,10 +202,6 @@ Namespace TELTANORSystem.Databases.GLDSYS
         Public Sub New(record As String)
             MyBase.New(record)
         End Sub
-
-        Public Function FromString(record As String, serverDataType As String) As PROGRAM_OPTION
-            Return New PROGRAM_OPTION(record)
-        End Function
 
         Public Property DiNo As String
         Public Property ProgramName As String
@@ -263,7 +211,7 @@ Namespace TELTANORSystem.Databases.GLDSYS
     ''' <summary>The use-tax liability object and sub-object. 16 characters.</summary>
     <RecordLayout("UtLiabOb:8Z UtLiabSo:8Z")>
     Public Class CSSF_OPTION
-        Inherits RecordBase
+        Inherits RecordBase(Of CSSF_OPTION)
 
         Public Sub New()
         End Sub
@@ -271,14 +219,6 @@ Namespace TELTANORSystem.Databases.GLDSYS
         Public Sub New(record As String)
             MyBase.New(record)
         End Sub
-
-        Public Function FromString(record As String, serverDataType As String) As CSSF_OPTION
-            Return New CSSF_OPTION(record)
-        End Function
-
-        Public Shared Function GetSize(serverDataType As String) As Integer
-            Return SizeOf(GetType(CSSF_OPTION))
-        End Function
 
         Public Property UtLiabOb As String
         Public Property UtLiabSo As String
@@ -287,7 +227,7 @@ Namespace TELTANORSystem.Databases.GLDSYS
     ''' <summary>An APY detail line with its use tax (rate in percent). 51 characters.</summary>
     <RecordLayout("ApdtAmount:13 ApdtUAmount:13 ApdtUFlag:1 ApdtUTrate:8.4 ApdtUOb4:8Z ApdtUOb2:8Z")>
     Public Class D_AP_DETAIL
-        Inherits RecordBase
+        Inherits RecordBase(Of D_AP_DETAIL)
 
         Public Sub New()
         End Sub
@@ -295,14 +235,6 @@ Namespace TELTANORSystem.Databases.GLDSYS
         Public Sub New(record As String)
             MyBase.New(record)
         End Sub
-
-        Public Function FromString(record As String, serverDataType As String) As D_AP_DETAIL
-            Return New D_AP_DETAIL(record)
-        End Function
-
-        Public Shared Function GetSize(serverDataType As String) As Integer
-            Return SizeOf(GetType(D_AP_DETAIL))
-        End Function
 
         Public Property ApdtAmount As Double
         Public Property ApdtUAmount As Double
@@ -315,7 +247,7 @@ Namespace TELTANORSystem.Databases.GLDSYS
     ''' <summary>An account-class field (matched to DISTRICT.AcFieldId). 40 characters.</summary>
     <RecordLayout("FieldId:4 FieldMnemonic:6 FieldName:30")>
     Public Class M_FIELD_MASTER
-        Inherits RecordBase
+        Inherits RecordBase(Of M_FIELD_MASTER)
         Implements TELTANORNetBase.IMasterfileRetriever
 
         Public Sub New()
@@ -324,10 +256,6 @@ Namespace TELTANORSystem.Databases.GLDSYS
         Public Sub New(record As String)
             MyBase.New(record)
         End Sub
-
-        Public Function FromString(record As String, serverDataType As String) As M_FIELD_MASTER
-            Return New M_FIELD_MASTER(record)
-        End Function
 
         Public Property FieldId As String
         Public Property FieldMnemonic As String

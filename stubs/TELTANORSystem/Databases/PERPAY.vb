@@ -17,7 +17,7 @@ Namespace TELTANORSystem.Databases.PERPAY
         "RaceEthnic:2 Race:2*5 HispanicLatino:1 Handicapped:1 Fringe:1 Veteran:1 NoDependents:2 " &
         "LoyaltyOath:1")>
     Public Class PER_PAY
-        Inherits RecordBase
+        Inherits RecordBase(Of PER_PAY)
 
         Public Sub New()
         End Sub
@@ -25,10 +25,6 @@ Namespace TELTANORSystem.Databases.PERPAY
         Public Sub New(record As String)
             MyBase.New(record)
         End Sub
-
-        Public Function FromString(record As String, serverDataType As String) As PER_PAY
-            Return New PER_PAY(record)
-        End Function
 
         Public Property DiSsn As String
         Public Property Ssn As Integer
@@ -90,7 +86,7 @@ Namespace TELTANORSystem.Databases.PERPAY
     ''' <summary>An employee's payroll master (PpmSsn 0 = not in payroll). 9 characters.</summary>
     <RecordLayout("PpmSsn:9")>
     Public Class M_PAYROLL_MASTER
-        Inherits RecordBase
+        Inherits RecordBase(Of M_PAYROLL_MASTER)
 
         Public Sub New()
         End Sub
@@ -98,10 +94,6 @@ Namespace TELTANORSystem.Databases.PERPAY
         Public Sub New(record As String)
             MyBase.New(record)
         End Sub
-
-        Public Function FromString(record As String, serverDataType As String) As M_PAYROLL_MASTER
-            Return New M_PAYROLL_MASTER(record)
-        End Function
 
         Public Property PpmSsn As Integer
     End Class
@@ -111,7 +103,7 @@ Namespace TELTANORSystem.Databases.PERPAY
     ''' </summary>
     <RecordLayout("Code:4 Name:30 NameAbbr:8 AuditDate:8 AuditId:4")>
     Public Class M_PAY_TYPE
-        Inherits RecordBase
+        Inherits RecordBase(Of M_PAY_TYPE)
 
         Public Sub New()
         End Sub
@@ -134,7 +126,7 @@ Namespace TELTANORSystem.Databases.PERPAY
     <RecordLayout("AddtlAreaCode:3 AddtlPhoneNo:7 Rffu:2 Street:30 City:20 State:2 ZipCode:10 CitCountry:3 " &
         "LcLangCode:3*3")>
     Public Class M_EMP_PP_EX
-        Inherits RecordBase
+        Inherits RecordBase(Of M_EMP_PP_EX)
 
         Public Sub New()
         End Sub
@@ -142,10 +134,6 @@ Namespace TELTANORSystem.Databases.PERPAY
         Public Sub New(record As String)
             MyBase.New(record)
         End Sub
-
-        Public Function FromString(record As String, serverDataType As String) As M_EMP_PP_EX
-            Return New M_EMP_PP_EX(record)
-        End Function
 
         Public Property AddtlAreaCode As Integer
         Public Property AddtlPhoneNo As Integer
@@ -164,7 +152,7 @@ Namespace TELTANORSystem.Databases.PERPAY
     ''' </summary>
     <RecordLayout("Ssn:9 ImmunizeCodes:4*10 ImmuDates:8*10")>
     Public Class M_EMP_EMER_DATA
-        Inherits RecordBase
+        Inherits RecordBase(Of M_EMP_EMER_DATA)
 
         Public Sub New()
         End Sub
@@ -172,10 +160,6 @@ Namespace TELTANORSystem.Databases.PERPAY
         Public Sub New(record As String)
             MyBase.New(record)
         End Sub
-
-        Public Function FromString(record As String, serverDataType As String) As M_EMP_EMER_DATA
-            Return New M_EMP_EMER_DATA(record)
-        End Function
 
         Public Property Ssn As Integer
         Public Property ImmunizeCodes As String()
@@ -185,7 +169,7 @@ Namespace TELTANORSystem.Databases.PERPAY
     ''' <summary>A pay schedule of a district. 38 characters.</summary>
     <RecordLayout("MpsDiNo:2Z MpsClass:6 MpsPaySched:30")>
     Public Class M_PAY_SCHEDULE
-        Inherits RecordBase
+        Inherits RecordBase(Of M_PAY_SCHEDULE)
 
         Public Sub New()
         End Sub
@@ -193,10 +177,6 @@ Namespace TELTANORSystem.Databases.PERPAY
         Public Sub New(record As String)
             MyBase.New(record)
         End Sub
-
-        Public Function FromString(record As String, serverDataType As String) As M_PAY_SCHEDULE
-            Return New M_PAY_SCHEDULE(record)
-        End Function
 
         Public Property MpsDiNo As String
         Public Property MpsClass As String
@@ -206,7 +186,7 @@ Namespace TELTANORSystem.Databases.PERPAY
     ''' <summary>A pay code. 34 characters.</summary>
     <RecordLayout("Code:4 Name:30")>
     Public Class M_PAY_CODE
-        Inherits RecordBase
+        Inherits RecordBase(Of M_PAY_CODE)
 
         Public Sub New()
         End Sub
@@ -214,10 +194,6 @@ Namespace TELTANORSystem.Databases.PERPAY
         Public Sub New(record As String)
             MyBase.New(record)
         End Sub
-
-        Public Function FromString(record As String, serverDataType As String) As M_PAY_CODE
-            Return New M_PAY_CODE(record)
-        End Function
 
         Public Property Code As String
         Public Property Name As String
@@ -226,7 +202,7 @@ Namespace TELTANORSystem.Databases.PERPAY
     ''' <summary>A pay location of a district (master file PERPAY.LOCATION). 36 characters.</summary>
     <RecordLayout("DiNo:2Z No:4Z Name:30")>
     Public Class LOCATION
-        Inherits RecordBase
+        Inherits RecordBase(Of LOCATION)
         Implements TELTANORNetBase.IMasterfileRetriever
 
         Public Sub New()
@@ -235,14 +211,6 @@ Namespace TELTANORSystem.Databases.PERPAY
         Public Sub New(record As String)
             MyBase.New(record)
         End Sub
-
-        Public Function FromString(record As String, serverDataType As String) As LOCATION
-            Return New LOCATION(record)
-        End Function
-
-        Public Shared Function GetSize(serverDataType As String) As Integer
-            Return SizeOf(GetType(LOCATION))
-        End Function
 
         Public Property DiNo As String
         Public Property No As String
@@ -252,7 +220,7 @@ Namespace TELTANORSystem.Databases.PERPAY
     ''' <summary>A district (master file PERPAY.DISTRICT). 32 characters.</summary>
     <RecordLayout("No:2Z Name:30")>
     Public Class DISTRICT
-        Inherits RecordBase
+        Inherits RecordBase(Of DISTRICT)
         Implements TELTANORNetBase.IMasterfileRetriever
 
         Public Sub New()
@@ -261,14 +229,6 @@ Namespace TELTANORSystem.Databases.PERPAY
         Public Sub New(record As String)
             MyBase.New(record)
         End Sub
-
-        Public Function FromString(record As String, serverDataType As String) As DISTRICT
-            Return New DISTRICT(record)
-        End Function
-
-        Public Shared Function GetSize(serverDataType As String) As Integer
-            Return SizeOf(GetType(DISTRICT))
-        End Function
 
         Public Property No As String
         Public Property Name As String
@@ -281,7 +241,7 @@ Namespace TELTANORSystem.Databases.PERPAY
     <RecordLayout("AuditTime:8 LastName:30 FirstName:30 MidInit:1 NameType:1 DateLastUsed:8 Comment:40 " &
         "Source:4 AuditId:4 AuditDate:8")>
     Public Class D_EMP_NAME_HIST
-        Inherits RecordBase
+        Inherits RecordBase(Of D_EMP_NAME_HIST)
 
         Public Sub New()
         End Sub
@@ -289,14 +249,6 @@ Namespace TELTANORSystem.Databases.PERPAY
         Public Sub New(record As String)
             MyBase.New(record)
         End Sub
-
-        Public Function FromString(record As String, serverDataType As String) As D_EMP_NAME_HIST
-            Return New D_EMP_NAME_HIST(record)
-        End Function
-
-        Public Shared Function GetSize(serverDataType As String) As Integer
-            Return SizeOf(GetType(D_EMP_NAME_HIST))
-        End Function
 
         Public Property AuditTime As Integer
         Public Property LastName As String

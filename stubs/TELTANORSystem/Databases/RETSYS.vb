@@ -9,7 +9,7 @@ Namespace TELTANORSystem.Databases.RETSYS
     ''' </summary>
     <RecordLayout("MtcYear:4 MtcMonth:2 MtcSystem:4 MtcStatus:1")>
     Public Class M_TRANS_CTL
-        Inherits RecordBase
+        Inherits RecordBase(Of M_TRANS_CTL)
 
         Public Sub New()
         End Sub
@@ -17,10 +17,6 @@ Namespace TELTANORSystem.Databases.RETSYS
         Public Sub New(record As String)
             MyBase.New(record)
         End Sub
-
-        Public Function FromString(record As String, serverDataType As String) As M_TRANS_CTL
-            Return New M_TRANS_CTL(record)
-        End Function
 
         Public Property MtcYear As Integer
         Public Property MtcMonth As Integer

@@ -59,6 +59,11 @@ Namespace TELTANORSystem.Databases
 
         Protected Sub New(record As String)
             Me.New()
+            Load(record)
+        End Sub
+
+        ''' <summary>Sets the fields from a record.</summary>
+        Protected Friend Sub Load(record As String)
             If String.IsNullOrEmpty(record) Then Return
             record = record.PadRight(SizeOf(Me.GetType()))
             Dim pos As Integer = 0
@@ -156,6 +161,29 @@ Namespace TELTANORSystem.Databases
                 Return day
             End If
             Return text
+        End Function
+
+    End Class
+
+    ''' <summary>A record class T: FromString and GetSize give a T and the width of its layout.</summary>
+    Public MustInherit Class RecordBase(Of T As {RecordBase(Of T), New})
+        Inherits RecordBase
+
+        Protected Sub New()
+        End Sub
+
+        Protected Sub New(record As String)
+            MyBase.New(record)
+        End Sub
+
+        Public Function FromString(record As String, serverDataType As String) As T
+            Dim result As New T()
+            result.Load(record)
+            Return result
+        End Function
+
+        Public Shared Function GetSize(serverDataType As String) As Integer
+            Return SizeOf(GetType(T))
         End Function
 
     End Class
