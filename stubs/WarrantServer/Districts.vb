@@ -13,14 +13,9 @@ Public Module Districts
     ''' <summary>F18: every district/year, each record dist a3 + FY a4 + DISTRICT; 04 when there are none.</summary>
     <Request("GLD", "WARR", "10", "05")>
     Public Function AllDistricts(req As ServerRequest, conn As Connection) As IEnumerable(Of ServerReply)
-        Dim records As New List(Of String)
-        SyncLock DataStore.Lock
-            For Each row In DataStore.Table("districts")
-                records.Add(row("No").PadLeft(3, "0"c) & FullYear(row("YrNo")) & BuildDistrict(row).AsString(conn.ServerDataType))
-            Next
-        End SyncLock
-        If records.Count = 0 Then Return {Reply(req, "04", "No district records")}
-        Return {Reply(req, "03", "", records)}
+        Return RowsReply(req, "districts", Function(row) True,
+                         Function(row) row("No").PadLeft(3, "0"c) & FullYear(row("YrNo")) & BuildDistrict(row).AsString(conn.ServerDataType),
+                         "No district records")
     End Function
 
     ''' <summary>F19: data dist n3 + FY4; 03 with the bare DISTRICT record, 04 when it is not stored.</summary>

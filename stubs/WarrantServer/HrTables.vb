@@ -12,28 +12,18 @@ Public Module HrTables
         Dim data As String = If(req.Message, "").PadRight(10)
         Dim fy As String = Xds.Yr2(data.Substring(0, 4))
         Dim cls As String = data.Substring(4, 6).Trim()
-        Dim records As New List(Of String)
-        SyncLock DataStore.Lock
-            For Each r In DataStore.Table("payschedules").Where(Function(x) x("YrNo") = fy AndAlso (cls = "" OrElse x("Class") = cls))
-                records.Add(New PERPAY.M_PAY_SCHEDULE With {.MpsDiNo = r("DiNo"), .MpsClass = r("Class"), .MpsPaySched = r("Name")}.AsString(conn.ServerDataType))
-            Next
-        End SyncLock
-        If records.Count = 0 Then Return {Reply(req, "04", "No pay schedules")}
-        Return {Reply(req, "03", "", records)}
+        Return RowsReply(req, "payschedules", Function(x) x("YrNo") = fy AndAlso (cls = "" OrElse x("Class") = cls),
+                         Function(r) New PERPAY.M_PAY_SCHEDULE With {.MpsDiNo = r("DiNo"), .MpsClass = r("Class"), .MpsPaySched = r("Name")}.AsString(conn.ServerDataType),
+                         "No pay schedules")
     End Function
 
     ''' <summary>H5: data FY2; 03 with 48-character records FY a2 + code a6 + name a30 + rfu a10.</summary>
     <Request("HRE", "PCTSUB", "12", "05")>
     Public Function PayScheduleCodes(req As ServerRequest, conn As Connection) As IEnumerable(Of ServerReply)
         Dim fy As String = Xds.Yr2(If(req.Message, ""))
-        Dim records As New List(Of String)
-        SyncLock DataStore.Lock
-            For Each r In DataStore.Table("payschedcodes").Where(Function(x) x("YrNo") = fy)
-                records.Add(fy & Fixed(r("Code"), 6) & Fixed(r("Name"), 30) & Space(10))
-            Next
-        End SyncLock
-        If records.Count = 0 Then Return {Reply(req, "04", "No pay schedule codes for fiscal year " & fy)}
-        Return {Reply(req, "03", "", records)}
+        Return RowsReply(req, "payschedcodes", Function(x) x("YrNo") = fy,
+                         Function(r) fy & Fixed(r("Code"), 6) & Fixed(r("Name"), 30) & Space(10),
+                         "No pay schedule codes for fiscal year " & fy)
     End Function
 
     ''' <summary>H6: data FY; 03 with M_PAY_CODE records of that year.</summary>
@@ -48,14 +38,9 @@ Public Module HrTables
     <Request("HRE", "HRPPMN", "12", "10")>
     Public Function VolDeds(req As ServerRequest, conn As Connection) As IEnumerable(Of ServerReply)
         Dim dist As String = Xds.Dist2(If(req.Message, ""))
-        Dim records As New List(Of String)
-        SyncLock DataStore.Lock
-            For Each r In DataStore.Table("voldeds").Where(Function(x) x("DiNo") = dist)
-                records.Add(r("Code").PadLeft(4, "0"c) & Fixed(r("Name"), 30) & Fixed(r("Abbr"), 8))
-            Next
-        End SyncLock
-        If records.Count = 0 Then Return {Reply(req, "04", "No voluntary deductions")}
-        Return {Reply(req, "03", "", records)}
+        Return RowsReply(req, "voldeds", Function(x) x("DiNo") = dist,
+                         Function(r) r("Code").PadLeft(4, "0"c) & Fixed(r("Name"), 30) & Fixed(r("Abbr"), 8),
+                         "No voluntary deductions")
     End Function
 
     ''' <summary>
@@ -86,14 +71,9 @@ Public Module HrTables
         Dim data As String = If(req.Message, "").PadRight(8)
         Dim dist As String = Xds.Dist2(data.Substring(0, 2))
         Dim loc As String = data.Substring(2, 4).Trim()
-        Dim records As New List(Of String)
-        SyncLock DataStore.Lock
-            For Each r In DataStore.Table("locations").Where(Function(x) x("DiNo") = dist AndAlso (loc = "" OrElse x("No") = loc.PadLeft(4, "0"c)))
-                records.Add(New PERPAY.LOCATION With {.DiNo = r("DiNo"), .No = r("No"), .Name = r("Name")}.AsString(conn.ServerDataType))
-            Next
-        End SyncLock
-        If records.Count = 0 Then Return {Reply(req, "04", "No pay locations")}
-        Return {Reply(req, "03", "", records)}
+        Return RowsReply(req, "locations", Function(x) x("DiNo") = dist AndAlso (loc = "" OrElse x("No") = loc.PadLeft(4, "0"c)),
+                         Function(r) New PERPAY.LOCATION With {.DiNo = r("DiNo"), .No = r("No"), .Name = r("Name")}.AsString(conn.ServerDataType),
+                         "No pay locations")
     End Function
 
     ''' <summary>H10 step 1: data dist n2 + "0" + SSN n9; 03 with the employee's PER_PAY, 04 when not found.</summary>

@@ -28,14 +28,9 @@ Public Module NetBaseRequests
     <Request("HRE", "STATDED", "12", "30")>
     Public Function StatDedProfiles(req As ServerRequest, conn As Connection) As IEnumerable(Of ServerReply)
         Dim data As String = If(req.Message, "").PadRight(6)
-        Dim records As New List(Of String)
-        SyncLock DataStore.Lock
-            For Each r In DataStore.Table("statdedprofiles").Where(Function(x) x("DiNo") = Xds.Dist2(data.Substring(0, 2)) AndAlso x("YrNo") = Xds.Yr2(data.Substring(2, 4)))
-                records.Add(r("Code").PadRight(6).Substring(0, 6) & r("Name").PadRight(30).Substring(0, 30))
-            Next
-        End SyncLock
-        If records.Count = 0 Then Return {Reply(req, "04", "No statutory deduction profiles")}
-        Return {Reply(req, "03", "", records)}
+        Return RowsReply(req, "statdedprofiles", Function(x) x("DiNo") = Xds.Dist2(data.Substring(0, 2)) AndAlso x("YrNo") = Xds.Yr2(data.Substring(2, 4)),
+                         Function(r) Fixed(r("Code"), 6) & Fixed(r("Name"), 30),
+                         "No statutory deduction profiles")
     End Function
 
 End Module

@@ -97,6 +97,17 @@ Public Module RequestHelpers
         Return ServerReply.Reply(req, status, info, records)
     End Function
 
+    ''' <summary>03 with a record (made by format) for each row of the table that match takes; 04 with emptyMessage when none.</summary>
+    Public Function RowsReply(req As ServerRequest, table As String, match As Func(Of Dictionary(Of String, String), Boolean),
+                              format As Func(Of Dictionary(Of String, String), String), emptyMessage As String) As IEnumerable(Of ServerReply)
+        Dim records As List(Of String)
+        SyncLock DataStore.Lock
+            records = DataStore.Table(table).Where(match).Select(format).ToList()
+        End SyncLock
+        If records.Count = 0 Then Return {Reply(req, "04", emptyMessage)}
+        Return {Reply(req, "03", "", records)}
+    End Function
+
 End Module
 
 ''' <summary>One client connection: the handshake identity and per-connection state (multi-send accumulation).</summary>

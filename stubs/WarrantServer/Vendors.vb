@@ -38,16 +38,11 @@ Public Module Vendors
     Public Function AdditionalAddresses(req As ServerRequest, conn As Connection) As IEnumerable(Of ServerReply)
         Dim data As String = If(req.Message, "").PadRight(10)
         Dim addrNo As String = data.Substring(8, 2).Trim()
-        Dim records As New List(Of String)
-        SyncLock DataStore.Lock
-            For Each r In DataStore.Table("vendoraddresses").Where(Function(x) x("DiNo") = Xds.Dist2(data.Substring(0, 2)) AndAlso x("VeNo") = data.Substring(2, 6) AndAlso (addrNo = "" OrElse x("AddrNo") = addrNo))
-                records.Add(r("DiNo") & r("VeNo") & r("AddrNo") & Fixed(r("Name"), 30) & Fixed(r("Addr1"), 30) & Fixed(r("Addr2"), 30) & Fixed(r("Addr3"), 30) &
-                            Fixed(r("City"), 18) & Fixed(r("State"), 2) & Fixed(r("Zip"), 10) & Fixed(r("Comment"), 50) & Fixed(r("Type"), 2) & Space(50) &
-                            Space(8) & Space(4) & "00000000")
-            Next
-        End SyncLock
-        If records.Count = 0 Then Return {Reply(req, "04", "No additional addresses")}
-        Return {Reply(req, "03", "", records)}
+        Return RowsReply(req, "vendoraddresses", Function(x) x("DiNo") = Xds.Dist2(data.Substring(0, 2)) AndAlso x("VeNo") = data.Substring(2, 6) AndAlso (addrNo = "" OrElse x("AddrNo") = addrNo),
+                         Function(r) r("DiNo") & r("VeNo") & r("AddrNo") & Fixed(r("Name"), 30) & Fixed(r("Addr1"), 30) & Fixed(r("Addr2"), 30) & Fixed(r("Addr3"), 30) &
+                                     Fixed(r("City"), 18) & Fixed(r("State"), 2) & Fixed(r("Zip"), 10) & Fixed(r("Comment"), 50) & Fixed(r("Type"), 2) & Space(50) &
+                                     Space(8) & Space(4) & "00000000",
+                         "No additional addresses")
     End Function
 
     ''' <summary>
