@@ -600,7 +600,8 @@ Partial Public Class Employee
 
     Public Overrides Function Equals(ByVal obj As Object) As Boolean
         Dim retVal As Boolean
-        If CType(obj, Employee).SSN = SSN Then
+        Dim other As Employee = TryCast(obj, Employee)
+        If other IsNot Nothing AndAlso other.SSN = SSN Then
             retVal = True
         End If
         Return retVal
