@@ -1018,7 +1018,7 @@ Partial Public Class Employee
             If anEmp Is Nothing Then
                 isError = True
             Else
-                SerializeEmployee(anEmp)
+                If Not SerializeEmployee(anEmp) Then isError = True
             End If
         Next
         Return Not (isError)
@@ -1096,7 +1096,7 @@ Partial Public Class Employee
             Dim dirInfo As New System.IO.DirectoryInfo(_SerializationFolder)
             Dim dirFiles() As System.IO.FileInfo = dirInfo.GetFiles()
             For Each oneFile As System.IO.FileInfo In dirFiles
-                If oneFile.Extension.Contains("emp") Then
+                If String.Equals(oneFile.Extension, ".emp", StringComparison.OrdinalIgnoreCase) Then
                     oneFile.Delete()
                 End If
 
@@ -1389,6 +1389,16 @@ Partial Public Class Employee
         End Try
         Try
             RemoveHandler _HRSCB.NotifyReceiveComplete, AddressOf ProcessGetEmployeesInList
+        Catch ex As Exception
+
+        End Try
+        Try
+            RemoveHandler _HRSCB.NotifyReceiveComplete, AddressOf ProcessGetEmployeeNameHistory
+        Catch ex As Exception
+
+        End Try
+        Try
+            RemoveHandler _HRSCB.NotifyReceiveComplete, AddressOf ProcessGetEmployeeKeyComments
         Catch ex As Exception
 
         End Try
@@ -1760,6 +1770,7 @@ Partial Public Class Employee
                                     If Not SuppressProgressForEmpData Then
                                         ShowProgress(ApplicationFriendlyName, "No perpay records found", 15)
                                     End If
+                                    _PerPay = New PERPAY.PER_PAY(Nothing)
                                 Else
                                     'Update status with the caller
                                     _mainForm.DisplayStatus("Perpay records received")
@@ -1774,6 +1785,7 @@ Partial Public Class Employee
                                 If Not SuppressProgressForEmpData Then
                                     ShowProgress(ApplicationFriendlyName, "No perpay records found", 15)
                                 End If
+                                _PerPay = New PERPAY.PER_PAY(Nothing)
                         End Select
 
                 End Select
@@ -2277,7 +2289,7 @@ Partial Public Class Employee
                 .AnnBaseDate = _PerPay.AnnBaseDate
 
                 'TB Immunization -  REF Emerdata cmd=04 opt=04
-                Dim iCode As Integer = 0
+                Dim iCode As Integer = -1
                 For iImmu As Integer = LBound(_PEmerData.ImmunizeCodes) To UBound(_PEmerData.ImmunizeCodes)
                     'Find out if there is TB Immunization: if yes then take the date that matches this index
                     If _PEmerData.ImmunizeCodes(iImmu) IsNot Nothing AndAlso UCase(_PEmerData.ImmunizeCodes(iImmu)).Contains("TB") Then
@@ -2290,7 +2302,11 @@ Partial Public Class Employee
                 .OKtoPay = _PerPay.OkToPay
                 .ElligibleForRehire = _PerPay.EligibleForRehire
 
-                .TBExDate = _PEmerData.ImmuDates(iCode)
+                If iCode >= 0 Then
+                    .TBExDate = _PEmerData.ImmuDates(iCode)
+                Else
+                    .TBExDate = Nothing
+                End If
 
                 .EVDueDate = _PerPay.EvalDueDate
                 .FingerPrintDate = _PerPay.FingerprintDate
