@@ -67,7 +67,9 @@ Module EntryPoint
         For Each arg As String In cmdArgs
             sb.Append(arg)
         Next
+#If DEBUG Then
         Clipboard.SetDataObject(sb.ToString)
+#End If
 
         ' Both handlers are attached before any startup work, so failures during startup are
         ' logged and offered for e-mail.
