@@ -2110,17 +2110,19 @@ Public NotInheritable Class GlobalServerCalls
 #Region "   GetVendorHoldMessageInfo"
 
     ''' <summary>
-    ''' The request is the 4-character district and year buffer. The result is cached for the rest
-    ''' of the process.
+    ''' The request is the 4-character district and year buffer. The result is cached until a request
+    ''' with a different Spec is made.
     ''' </summary>
     Public Shared Function GetVendorHoldMessageInfo(ByRef SearchSocket As TELTANORSocketProxy, Spec As VendorHoldMessageInfoRequestBuffer) As VendorHoldMessageInfo
-        ' Only the first call in the process sends a request. Every later call returns that first
-        ' result, whatever Spec holds, including a Nothing result.
+        ' A request is sent on the first call and whenever Spec differs from the last request. A
+        ' later call with the same Spec returns the earlier result, including a Nothing result.
         Static sCalled As Boolean = False
+        Static sLastSpec As String = Nothing
 
         ' get default hold message from GLDSYS
-        If sCalled Then Return _GetVendorHoldMessageInfoResult
+        If sCalled AndAlso Spec.ToString() = sLastSpec Then Return _GetVendorHoldMessageInfoResult
         sCalled = True
+        sLastSpec = Spec.ToString()
         ' The cached result is cleared before sending, so a reply with neither "00" data nor "04"
         ' leaves Nothing cached.
         _GetVendorHoldMessageInfoResult = Nothing
@@ -2346,7 +2348,7 @@ Public NotInheritable Class GlobalServerCalls
                 If Not String.IsNullOrEmpty(Trim(VendorState)) Then
                     .Append(VendorState.Trim)
                     .Append(" ")
-                Else
+                ElseIf Not String.IsNullOrEmpty(Trim(VendorCity)) Then
                     Try
                         ' With no state, this removes the ", " added after the city and puts a
                         ' single space before the ZIP.
@@ -3766,6 +3768,7 @@ Public NotInheritable Class GlobalServerCalls
         _IsSearching = True
 
         _GetPayScheduleCodeResult = New PayScheduleCode()
+        _GetPayScheduleCodeResults = New PayScheduleCode() {}
         _GetPayScheduleCodeResultErrorMsg = ""
 
         Dim sti As New ServerTaskInfo("HRE", "PCTSUB", "GENERAL")
@@ -4202,6 +4205,8 @@ Public NotInheritable Class GlobalServerCalls
 
         Catch ex As Exception
         End Try
+        _IsSearching = False
+        _IsProcessing = False
     End Sub
 #End Region
 
