@@ -942,11 +942,9 @@ Public Class WarrantManager
     ' Set processing flag
     _IsProcessing = True
 
-    ' i equals max_accts after a full first batch. It also equals max_accts when exactly 68
-    ' accounts came through the Else branch; then this block runs with an empty loop and sends a
-    ' batch with NumberOfRecords 0. The second batch takes every remaining account and is not
-    ' capped at 68, so 150 accounts go out as 68 then 82.
-    If i = max_accts And i <= accts.Length Then
+    ' i equals max_accts after a full first batch, and a second batch takes every remaining
+    ' account. After the Else branch i equals accts.Length, so no second batch goes out.
+    If i = max_accts And i < accts.Length Then
       ' We may have more accounts to send; this happens when 
       ' we sent the maximum amount at once the last time.
 
@@ -1234,7 +1232,7 @@ Public Class WarrantManager
     If FileReady Then
       ' ShellExecuteA opens the file with the program associated with its extension; 1 is
       ' SW_SHOWNORMAL. DocumentNameOut is set only on this path.
-      If CInt(ShellExecuteA(FormHandle, "open", DocumentName, "", "", 1)) <> 0 Then
+      If CInt(ShellExecuteA(FormHandle, "open", DocumentName, "", "", 1)) > 32 Then
         ' worked
         DocumentNameOut = "Open " + FileType.ToUpper + ": " + DocumentName
         Return True
@@ -1345,7 +1343,7 @@ Public Class WarrantManager
 
     ' Show the document.
     If FileReady Then
-      If CInt(ShellExecuteA(FormHandle, "open", DocumentName, "", "", 1)) <> 0 Then
+      If CInt(ShellExecuteA(FormHandle, "open", DocumentName, "", "", 1)) > 32 Then
         ' worked
         DocumentNameOut = "Open " + FileType.ToUpper + ": " + DocumentName
         Return True
@@ -1472,7 +1470,7 @@ Public Class WarrantManager
   Private Shared Sub ProcessGetWarrantExists(ByVal sender As Object, ByRef MH As TELTANORSocketProxy.MessageHeaderNET, ByVal strInfo As String, ByVal ServerReqStatus As TELTANORSocketProxy.ServerRequestStatus)
     Dim records() As String
     ' Handle only these commands
-    If (MH.strCmd = STR_10) Or (MH.strOption = "06") Then
+    If (MH.strCmd = STR_10) And (MH.strOption = "06") Then
       Try
         ' Indicate processing.
         _IsProcessing = True
@@ -1547,7 +1545,7 @@ Public Class WarrantManager
     Dim records() As String
 
     ' Handle only these commands
-    If (MH.strCmd = STR_05) Or (MH.strOption = "06") Then
+    If (MH.strCmd = STR_05) And (MH.strOption = "06") Then
       Try
         ' Indicate processing.
         _IsProcessing = True
@@ -1820,6 +1818,47 @@ Public Class WarrantManager
       RemoveHandler EntryPoint._SCB.NotifyReceiveComplete, AddressOf ProcessGetWARPYHUpdate
     Catch ex As Exception
 
+    End Try
+
+    Try
+      RemoveHandler EntryPoint._SCB.NotifyReceiveComplete, AddressOf ProcessVoidWarrant
+    Catch ex As Exception
+    End Try
+    Try
+      RemoveHandler EntryPoint._SCB.NotifyReceiveComplete, AddressOf ProcessVerifyWarrant
+    Catch ex As Exception
+    End Try
+    Try
+      RemoveHandler EntryPoint._SCB.NotifyReceiveComplete, AddressOf ProcessDeleteWarrant
+    Catch ex As Exception
+    End Try
+    Try
+      RemoveHandler EntryPoint._SCB.NotifyReceiveComplete, AddressOf ProcessGetPAYAccounts
+    Catch ex As Exception
+    End Try
+    Try
+      RemoveHandler EntryPoint._SCB.NotifyReceiveComplete, AddressOf ProcessSearchHANDWarrants
+    Catch ex As Exception
+    End Try
+    Try
+      RemoveHandler EntryPoint._SCB.NotifyReceiveComplete, AddressOf ProcessAddHANDWarrant
+    Catch ex As Exception
+    End Try
+    Try
+      RemoveHandler EntryPoint._SCB.NotifyReceiveComplete, AddressOf ProcessGetWarrantExists
+    Catch ex As Exception
+    End Try
+    Try
+      RemoveHandler EntryPoint._SCB.NotifyReceiveComplete, AddressOf ProcessGetInitWarr
+    Catch ex As Exception
+    End Try
+    Try
+      RemoveHandler EntryPoint._SCB.NotifyReceiveComplete, AddressOf ProcessCancelPAYWarrant
+    Catch ex As Exception
+    End Try
+    Try
+      RemoveHandler EntryPoint._SCB.NotifyReceiveComplete, AddressOf ProcessSearchWarrantsBySSN
+    Catch ex As Exception
     End Try
 
     Try
