@@ -441,6 +441,8 @@ Friend Class WarrantPresets
 			SortByFund = False
             DateEnteredStart = Nothing
             DateEnteredEnd = Nothing
+            DatePaidStart = Nothing
+            DatePaidEnd = Nothing
             WarrantFrom = Space(8)
 			WarrantTo = Space(8)
 		End Sub
@@ -1381,6 +1383,8 @@ Friend Class WarrantPresets
 
 		Public Sub ClearPreset() Implements IWarrantPreset.ClearPreset
             RetainPresets = True
+            ReportTitle = Space(30)
+            SortBy = Space(1)
             StartingDate = Nothing
             EndingDate = Nothing
         End Sub
