@@ -144,12 +144,14 @@ Public Class ReportLauncher
             _requestReportResult.JobNumber = Trim(strInfo)
             _requestReportResult.ErrMsg = Nothing
             RemoveHandler _SCB.NotifyProcessCommand, AddressOf ProcessRequestReport
+            RemoveHandler _SCB.NotifyServerTimeout, AddressOf HandleTimeout
             _IsProcessing = False
           Case "04"  ' error concluded 
             RemoveHandler _SCB.NotifyProcessCommand, AddressOf ProcessRequestReport
             ' An error replaces the whole result object, so any job script lines gathered under
             ' status "02" are dropped.
             _requestReportResult = New ReportRequestResponse(False, Nothing, Trim(strInfo))
+            RemoveHandler _SCB.NotifyServerTimeout, AddressOf HandleTimeout
             _IsProcessing = False
           ' This detaches the handler but leaves _IsProcessing set, so RequestReport keeps waiting
           ' until a timeout clears it.
@@ -159,6 +161,7 @@ Public Class ReportLauncher
         End Select
       Catch ex As Exception
         RemoveHandler _SCB.NotifyProcessCommand, AddressOf ProcessRequestReport
+        RemoveHandler _SCB.NotifyServerTimeout, AddressOf HandleTimeout
         _IsProcessing = False
       End Try
     End If
