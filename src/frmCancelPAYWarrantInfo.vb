@@ -44,8 +44,8 @@ Public Class frmCancelPAYWarrantInfo
 
         ' Set the default screen entries
         ClearForm()
-        ' The default fiscal year is set only when the form is built, and a reused form keeps the
-        ' last value.
+        ' The default fiscal year is set when the form is built, and again each time the form is
+        ' reused.
         qtbFY.Text = TELTANORClass.UserYear
 
     End Sub
@@ -68,9 +68,12 @@ Public Class frmCancelPAYWarrantInfo
         If _theForm Is Nothing OrElse _theForm.IsDisposed Then
             _theForm = New frmCancelPAYWarrantInfo
         End If
-        ' Only the date and reason are reset. The fiscal year and effective year/quarter boxes
-        ' keep the text left by the previous call.
+        ' The date and reason are cleared, the fiscal year is set to its default, and the
+        ' effective year/quarter boxes are cleared so they default again for this warrant.
         _theForm.ClearForm()
+        _theForm.qtbFY.Text = TELTANORClass.UserYear
+        _theForm.qtbEffYr.Clear()
+        _theForm.qtbEffQtr.Clear()
 
         ' This must come before ShowDialog, since every check inside the dialog reads this value.
         _cwrp = cwrp
@@ -163,9 +166,9 @@ Public Class frmCancelPAYWarrantInfo
                 End If
 
 
-                ' Here the upper bound is the cancel date's year + 1. qtbEffYr_Validating instead
-                ' checks from the paid year - 1 to the paid year + 1.
-                If iEYR > dtCancelDate.Year + 1 Then
+                ' Here the upper bound is the paid year + 1. qtbEffYr_Validating checks from the
+                ' paid year - 1 to the paid year + 1.
+                If iEYR > iPAYYr + 1 Then
                     ShowStatus("Cancellation year cannot be more than date paid year + 1")
                     qtbEffYr.Focus()
                     Return False
