@@ -17,6 +17,7 @@ Public Class frmViewWarrantPAYPdf
     Private _referenceNode As LinkNode
     Private _OKtoChangeDistrict As Boolean
     Private _Warrantlist As GlobalServerCalls.WarrantPAYPDFList()
+    Private _WarrantlistSSN As String = ""
 
     Private Declare Function ShellExecuteA Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hWnd As IntPtr, ByVal lpOperation As String, _
         ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As IntPtr
@@ -329,6 +330,7 @@ Public Class frmViewWarrantPAYPdf
         End With
         StartProgress()
         Me._Warrantlist = GlobalServerCalls.GetWarrantPAYPDFLists(EntryPoint._MySocketProxy, WarrantPAYPDFListParms)
+        Me._WarrantlistSSN = WarrantPAYPDFListParms.EmployeeSSN
         CloseProgress()
         Try
             ' No result, an empty array, or a Nothing first entry all count as "No records found".
@@ -383,9 +385,9 @@ Public Class frmViewWarrantPAYPdf
                 With dpp
                     .District = Me.cboDistricts.Text
                     .DocumentID = dr.DocumentID
-                    ' The SSN is read from the box when the document is opened. If the box was
-                    ' edited after listing, the new text is sent.
-                    .EmployeeSSN = Trim(Me.qtbSSN.Text)
+                    ' The SSN is the one used when the list was fetched. Later edits to the box
+                    ' are not sent.
+                    .EmployeeSSN = Me._WarrantlistSSN
                     .WarrantNumber = dr.WarrantNumber
                 End With
                 StartProgress()
@@ -437,8 +439,9 @@ Public Class frmViewWarrantPAYPdf
                     objWriter.Write(contents)
                     objWriter.Close()
                     success = True
-                Catch
+                Catch ex As Exception
                     success = False
+                    DisplayStatus("could not write file: " & tempfilename & " (" & ex.Message & ")")
                 End Try
             End If
         End If
