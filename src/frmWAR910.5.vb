@@ -659,8 +659,8 @@ qtbDDRangeTo.Validating
             tb.Text = ""
             Exit Sub
         End If
-        ' IsNumeric is the VB test and also accepts signs, a decimal point and surrounding spaces.
-        If IsNumeric(txt) Then
+        ' Only the digits 0 to 9 are accepted, with surrounding spaces allowed.
+        If System.Text.RegularExpressions.Regex.IsMatch(txt.Trim, "^[0-9]+$") Then
             ' The length test uses the untrimmed text, but the padding uses the trimmed text. For
             ' example, "123" becomes "00000123". Text of 8 or more characters is left as typed.
             If txt.Length < 8 Then tb.Text = GetFixedLengthString(txt.Trim, 8, "0", False)
