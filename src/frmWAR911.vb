@@ -182,8 +182,8 @@ Partial Public Class frmWAR911
     End Sub
 
     ''' <summary>
-    ''' This resets the screen only and leaves the presets object untouched. Any exception is
-    ''' swallowed.
+    ''' This resets the screen and leaves the presets object untouched, except RetainPresets,
+    ''' which follows the retain check. Any exception is swallowed.
     ''' </summary>
     Public Overrides Sub ClearForm()
         Try
@@ -192,6 +192,8 @@ Partial Public Class frmWAR911
             qdtEndDate.ClearDate()
             qdtEndDate.ClearDate()
             tsmRetainParameters.Checked = True
+            tsmClearOnExit.Checked = False
+            CurrPresets.RetainPresets = tsmRetainParameters.Checked
             qcbSortOption.SelectedIndex = -1
             qtbReportTitle.Text = ""
         Catch ex As Exception
