@@ -44,7 +44,7 @@ Partial Public Class frmWAR920
         DateEdStart.Name = "DateEdStart"
         DateEdEnd = qdtEndDate.MaskedTB
         DateEdEnd.Name = "DateEdEnd"
-        DateEdPostingDate = qdtEndDate.MaskedTB
+        DateEdPostingDate = qdtRedeemedPostingDate.MaskedTB
         DateEdPostingDate.Name = "DateEdPostingDate"
 
 
