@@ -531,9 +531,11 @@ Partial Public Class frmWAR920
         qtbHistoryFilename.MaxLength = maxNumberBlocks * maxBlockLength + 1 ' extra for period between two blocks
 
         ' set length of history filename control to fit the longest filename
-        textSize = qtbHistoryFilename.CreateGraphics.MeasureString(New String("W"c, maxBlockLength) & "." &
-                                                                   New String("W"c, maxBlockLength),
-                                                                   qtbHistoryFilename.Font).ToSize
+        Using g As System.Drawing.Graphics = qtbHistoryFilename.CreateGraphics
+            textSize = g.MeasureString(New String("W"c, maxBlockLength) & "." &
+                                       New String("W"c, maxBlockLength),
+                                       qtbHistoryFilename.Font).ToSize
+        End Using
 
         qtbHistoryFilename.Width = textSize.Width + 12
     End Sub
