@@ -506,7 +506,9 @@ Public Class frmWARAPC
                             Me.CurrAPYAccountsRecords.APYAccounts IsNot Nothing AndAlso _
                                 Me.CurrAPYAccountsRecords.APYAccounts.Length >= 1 Then
 
-            SetUpAccountClass(Me.acctDummy, Me.CurrGLDSYSDISTObject.Value, True)
+            If Me.CurrGLDSYSDISTObject IsNot Nothing Then
+                SetUpAccountClass(Me.acctDummy, Me.CurrGLDSYSDISTObject.Value, True)
+            End If
 
             'Ua_acct_class_lookup' files don't have these columns (rclass, dicd etc) in them 
             Me.acctDummy.AllowLookUp = False
