@@ -156,7 +156,7 @@ Partial Public Class frmWARAPH
             Case "GridOutput"
                 Me.grdDetails.OutputGrid()
 
-            Case "Status" : TELTANORGlobal.ShowStatus("Client server activity")
+            Case "ShowStatus" : TELTANORGlobal.ShowStatus("Client server activity")
 
             Case "Refresh"
                 RefreshData()
@@ -203,7 +203,7 @@ Partial Public Class frmWARAPH
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show("Could not refresh warrant #" & warrantNo & ": " & ex.Message, "Refresh Data", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
 
