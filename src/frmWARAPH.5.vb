@@ -587,7 +587,7 @@ Partial Public Class frmWARAPH
 				If mcol = grdDetails.Columns(Me.UTFLAG).Index Then
 					Try
 
-						RemoveHandler cb.SelectionChangeCommitted, AddressOf HandleComboBox_SelectedIndexChanged
+						RemoveHandler cb.SelectedIndexChanged, AddressOf HandleComboBox_SelectedIndexChanged
 					Catch ex As Exception
 
 					End Try
