@@ -663,7 +663,9 @@ Public Class frmWARPYC
             ' Rows are added only when at least one account line exists. ClearForm emptied the
             ' grid earlier, so ix matches each new row's index.
             If CurrPAYAccountsRecords IsNot Nothing AndAlso CurrPAYAccountsRecords.PAYAccounts IsNot Nothing AndAlso CurrPAYAccountsRecords.PAYAccounts.Length >= 1 Then
-                Call SetUpAccountClass(Me.acctDummy, CurrGLDSYSDISTObject.Value, False)
+                If CurrGLDSYSDISTObject IsNot Nothing Then
+                    Call SetUpAccountClass(Me.acctDummy, CurrGLDSYSDISTObject.Value, False)
+                End If
                 With Me.grdDetails
                     Dim acctDisplay As String = ""
 
