@@ -53,6 +53,7 @@ Partial Public Class frmWARPYH
                 Windows.Forms.Application.DoEvents()
             End While
         Catch ex As Exception
+            RemoveHandler _MTransCtl.NotifyGetRecordsDone, AddressOf MTransCtlDataRcvd
             ' The bar is hidden at once here, so the CloseProgress call that follows finds it
             ' invisible and does nothing.
             _IsSearching = False
