@@ -103,8 +103,8 @@ Partial Public Class frmWARPYH
             ' The CurrFY setter itself runs InitWarrants and reloads locations, schedule codes,
             ' pay types and deductions.
             Me.CurrFY = getFullYear(fy)
-            ' Only a failed or invalid warrant initialization returns False. Any later exception
-            ' is swallowed, so the result is True once initialization passes.
+            ' A failed or invalid warrant initialization returns False, and so does any later
+            ' exception, so the result is True only once initialization and setup both pass.
             If Not (InitWarrants()) Then
                 MessageBox.Show("Cannot run WARPYH in District " & dist & " year " & fy & vbCrLf & vbCrLf & "Reason:" & vbCrLf & _initwarr.ErrMsg, "Cannot run WARPYH", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Return False
@@ -147,6 +147,8 @@ Partial Public Class frmWARPYH
             ' place.
             PopulateSubjectivityCodes()
         Catch ex As Exception
+            MessageBox.Show("Cannot run WARPYH in District " & dist & " year " & fy & vbCrLf & vbCrLf & "Reason:" & vbCrLf & ex.Message, "Cannot run WARPYH", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return False
         End Try
         Return True
     End Function
