@@ -403,18 +403,20 @@ Partial Public Class frmWARPYH
 
     Private Sub AddAccountRow()
         ' The toolbar command is routed to the add button of the current tab, and other tabs do
-        ' nothing. Exceptions raised by the click handler are discarded.
+        ' nothing. Exceptions raised by the click handler are reported.
         Select Case currTab
             Case PrimaryTabs.Payroll
                 Try
                     btnAddEntry.PerformClick()
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
                 End Try
             Case PrimaryTabs.VoluntaryDeductions
                 Try
                     btnAddEntryVD.PerformClick()
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
                 End Try
             Case Else
@@ -428,12 +430,14 @@ Partial Public Class frmWARPYH
                 Try
                     btnRemoveEntry.PerformClick()
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
                 End Try
             Case PrimaryTabs.VoluntaryDeductions
                 Try
                     btnRemoveEntryVD.PerformClick()
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
                 End Try
             Case Else
@@ -447,12 +451,14 @@ Partial Public Class frmWARPYH
                 Try
                     btnUpdateSelectedRow.PerformClick()
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
                 End Try
             Case PrimaryTabs.VoluntaryDeductions
                 Try
                     btnUpdateSelectedRowVD.PerformClick()
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
                 End Try
             Case Else
@@ -481,12 +487,13 @@ Partial Public Class frmWARPYH
 #Region "Button-ish methods"
     Private Sub SaveAndReturn()
         Try
-            ' The form closes only when SaveData returns True. An exception leaves it open with
-            ' nothing reported.
+            ' The form closes only when SaveData returns True. An exception leaves it open and
+            ' is reported.
             If SaveData() Then
                 Me.Close()
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -497,6 +504,7 @@ Partial Public Class frmWARPYH
         Try
             SaveData()
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub
@@ -512,7 +520,7 @@ Partial Public Class frmWARPYH
             _AddSucceeded = True
             sMessage = "Warrant " & _WARPYHUpdate.WarrantRec.Value.No & " added successfuly"
             DisplayStatus(sMessage)
-            MessageBox.Show(sMessage, "Add PAY Hand Warrant Succeeded", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            MessageBox.Show(sMessage, "Add PAY Hand Warrant Succeeded", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else
             _AddSucceeded = False
             ' On failure the text comes from WarrantManager's last-result message rather than from
