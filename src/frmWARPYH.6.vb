@@ -182,7 +182,11 @@ Partial Public Class frmWARPYH
                     sb.Append("Rate is required.  ")
                     If CtlToFocusOn Is Nothing Then CtlToFocusOn = qmbRate
                 End If
-                .RateType = qcbRT.SelectedValue.ToString
+                If qcbRT.SelectedValue Is Nothing Then
+                    .RateType = ""
+                Else
+                    .RateType = qcbRT.SelectedValue.ToString
+                End If
                 If .RateType.Trim = "" Then
                     sb.Append("Rate Type (RT) is required.  ")
                     If CtlToFocusOn Is Nothing Then CtlToFocusOn = qcbRT
@@ -357,7 +361,7 @@ Partial Public Class frmWARPYH
                     End If
                 End If
             End With
-            If Trim(qcbSUI.SelectedValue.ToString) = "" Then
+            If qcbSUI.SelectedValue Is Nothing OrElse Trim(qcbSUI.SelectedValue.ToString) = "" Then
                 sb.Append("SUI is required.  ")
                 If CtlToFocusOn Is Nothing Then CtlToFocusOn = qcbSUI
             End If
@@ -397,6 +401,9 @@ Partial Public Class frmWARPYH
                                 ServicePeriodBegin = DateSerial(CInt(Mid(_SvcBegin, 5, 2)), CInt(Mid(_SvcBegin, 1, 2)), CInt(Mid(_SvcBegin, 3, 2)))
                             End If
                         End If
+                    Else
+                        sb.Append("If AC > 30 Svc Begin format is MMDDYY.  ")
+                        If CtlToFocusOn Is Nothing Then CtlToFocusOn = qtbSvcBegin
                     End If
                     If _SvcEnd = "" Then
                         ServicePeriodEnd = qdpSTRSServicePeriodEnd.DateOnScreen
@@ -418,6 +425,9 @@ Partial Public Class frmWARPYH
                                 ServicePeriodEnd = DateSerial(CInt(Mid(_SvcEnd, 5, 2)), CInt(Mid(_SvcEnd, 1, 2)), CInt(Mid(_SvcEnd, 3, 2)))
                             End If
                         End If
+                    Else
+                        sb.Append("If AC > 30 Svc End format is MMDDYY.  ")
+                        If CtlToFocusOn Is Nothing Then CtlToFocusOn = qtbSvcEnd
                     End If
                     ' The order is compared only when both dates were parsed. A date that failed
                     ' its format check stays zero and skips this test.
@@ -441,6 +451,9 @@ Partial Public Class frmWARPYH
                             sb.Append("If AC <= 30 Svc Begin format is MMYY.  ")
                             If CtlToFocusOn Is Nothing Then CtlToFocusOn = qtbSvcBegin
                         End If
+                    ElseIf _SvcBegin <> "" Then
+                        sb.Append("If AC <= 30 Svc Begin format is MMYY.  ")
+                        If CtlToFocusOn Is Nothing Then CtlToFocusOn = qtbSvcBegin
                     End If
                     ' The end date is cleared, so any end date typed for a PERS line is discarded.
                     _SvcEnd = "" 'If AC <= 30 then PERS Service Period End is not used
@@ -500,7 +513,8 @@ Partial Public Class frmWARPYH
                 End If
             End If
         Catch ex As Exception
-
+            DisplayStatus(ex.Message)
+            Return False
         End Try
     End Function
     ''' <summary>
