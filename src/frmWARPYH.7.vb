@@ -124,58 +124,58 @@ Partial Public Class frmWARPYH
             .PrimaryKey = prk
 
 
-            .Columns.Add(C_RATE, Type.GetType("System.String"))
+            col = .Columns.Add(C_RATE, Type.GetType("System.String"))
             col.Caption = "Rate"
 
-            .Columns.Add(C_RT, Type.GetType("System.String"))
+            col = .Columns.Add(C_RT, Type.GetType("System.String"))
             col.Caption = "RT"
 
-            .Columns.Add(C_UNITS, Type.GetType("System.String"))
+            col = .Columns.Add(C_UNITS, Type.GetType("System.String"))
             col.Caption = "Units"
 
-            .Columns.Add(C_EXTGROSS, Type.GetType("System.String"))
+            col = .Columns.Add(C_EXTGROSS, Type.GetType("System.String"))
             col.Caption = "Ext Gross"
 
-            .Columns.Add(C_PTY, Type.GetType("System.String"))
+            col = .Columns.Add(C_PTY, Type.GetType("System.String"))
             col.Caption = "Pay Type"
 
-            .Columns.Add(C_STDED, Type.GetType("System.String"))
+            col = .Columns.Add(C_STDED, Type.GetType("System.String"))
             col.Caption = "St Ded"
 
-            .Columns.Add(C_SUI, Type.GetType("System.String"))
+            col = .Columns.Add(C_SUI, Type.GetType("System.String"))
             col.Caption = "SUI"
 
-            .Columns.Add(C_PSCH, Type.GetType("System.String"))
+            col = .Columns.Add(C_PSCH, Type.GetType("System.String"))
             col.Caption = "Pay Sched"
 
-            .Columns.Add(C_RETBASE, Type.GetType("System.String"))
+            col = .Columns.Add(C_RETBASE, Type.GetType("System.String"))
             col.Caption = ""
 
-            .Columns.Add(C_AC, Type.GetType("System.String"))
+            col = .Columns.Add(C_AC, Type.GetType("System.String"))
             col.Caption = "AC"
 
-            .Columns.Add(C_PC, Type.GetType("System.String"))
+            col = .Columns.Add(C_PC, Type.GetType("System.String"))
             col.Caption = "PC"
 
-            .Columns.Add(C_CC, Type.GetType("System.String"))
+            col = .Columns.Add(C_CC, Type.GetType("System.String"))
             col.Caption = "CC"
 
-            .Columns.Add(C_RPTYR, Type.GetType("System.String"))
+            col = .Columns.Add(C_RPTYR, Type.GetType("System.String"))
             col.Caption = "Rpt Yr"
 
-            .Columns.Add(C_RPTMO, Type.GetType("System.String"))
+            col = .Columns.Add(C_RPTMO, Type.GetType("System.String"))
             col.Caption = "Rpt Mo"
 
-            .Columns.Add(C_SVCBEGIN, Type.GetType("System.String"))
+            col = .Columns.Add(C_SVCBEGIN, Type.GetType("System.String"))
             col.Caption = "Svc Begin"
 
-            .Columns.Add(C_SVCEND, Type.GetType("System.String"))
+            col = .Columns.Add(C_SVCEND, Type.GetType("System.String"))
             col.Caption = "Svc End"
 
-            .Columns.Add(C_WSCH, Type.GetType("System.String"))
+            col = .Columns.Add(C_WSCH, Type.GetType("System.String"))
             col.Caption = "W-Sch"
 
-            .Columns.Add(C_TWIN, Type.GetType("System.String"))
+            col = .Columns.Add(C_TWIN, Type.GetType("System.String"))
             col.Caption = "Twin"
 
         End With
