@@ -509,7 +509,9 @@ Partial Public Class frmWARPYH
                     VolDeds = GlobalServerCalls.CallForVolDeds(EntryPoint._HRSocketProxy, CurrDist)
                     _VolDedDi = CurrDist
                 Catch ex As Exception
-                    'Do nothing
+                    'Empty the dropdown so no deductions from another district remain selectable
+                    VolDeds = New GlobalServerCalls.VolDed() {}
+                    DisplayStatus("Unable to load deductions for district " & CurrDist)
                 End Try
 
                 Exit Sub
