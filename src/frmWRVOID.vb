@@ -112,7 +112,7 @@ Public Class frmWRVOID
         Me.DateEdVoid.Name = "DateEdVoid"
         ' Any security flag other than "W" puts the form in inquiry mode. That disables voiding
         ' but leaves verification available.
-        If _referenceNode.SecurityFlag <> "W" Then
+        If _referenceNode Is Nothing OrElse _referenceNode.SecurityFlag <> "W" Then
             Mode = DATA_FORM_MODE.ModeInquiry
         End If
     End Sub
@@ -651,8 +651,9 @@ Public Class frmWRVOID
     End Sub
 
     Private Sub frmWRVOID_Paint(sender As Object, e As PaintEventArgs) Handles MyBase.Paint
-        ' The caption is rebuilt on every paint from the reference node's name and the user's
-        ' district values.
+        ' When a reference node is set, the caption is rebuilt on every paint from its name and
+        ' the user's district values.
+        If Me._referenceNode Is Nothing Then Return
         CoreRoutines.SetupFormCaption(Me, Me._referenceNode.Name, TELTANORClass.UserDiNo & " - " & TELTANORClass.UserDiName, "TELTANOR/OASIS")
     End Sub
 
