@@ -82,6 +82,7 @@ Module modGlobal
 
     Friend _PayLocationsDictionary As New Dictionary(Of String, TELTANORSystem.TELTANORNetBase.IMasterfileRetriever)
     Friend _PERPAYDistrictsDictionary As New Dictionary(Of String, TELTANORSystem.TELTANORNetBase.IMasterfileRetriever)
+    Private _GLDSYSDistrictRecordsDictionary As New Dictionary(Of String, TELTANORSystem.Databases.GLDSYS.DISTRICT)
 
 
     ''' <summary>
@@ -805,9 +806,9 @@ Module modGlobal
             strMinutes = Mid(strTime, 3, 2)
             strSeconds = Mid(strTime, 5, 2)
 
-            ' Two-digit strings compare in numeric order, so the range tests work as text. Hour
-            ' "00" is outside 01 to 23 and becomes "01".
-            If strHour < "01" Or strHour > "23" Then
+            ' Two-digit strings compare in numeric order, so the range tests work as text. An hour
+            ' outside 00 to 23 becomes "01".
+            If strHour < "00" Or strHour > "23" Then
                 strHour = "01"
             End If
             If strMinutes < "00" Or strMinutes > "59" Then
@@ -1199,8 +1200,8 @@ Module modGlobal
             If qdd.DataSource Is Nothing Then Exit Sub
             Dim sw As Integer = 20
             ' The data source must be a DataTable, or the cast throws and is swallowed. The column
-            ' is found by ColumnName.
-            Dim w As Integer = GetLongestItem(qdd, CType(qdd.DataSource, DataTable), ColumnName, 0, f) + sw
+            ' is found by ColumnName, or by ColumnIndex when ColumnName is empty.
+            Dim w As Integer = GetLongestItem(qdd, CType(qdd.DataSource, DataTable), ColumnName, ColumnIndex, f) + sw
             With qdd
                 If w > 0 AndAlso w > .Width Then
                     .DropDownWidth = w
@@ -1212,7 +1213,7 @@ Module modGlobal
 
     Friend Function GetLongestItem(ByVal qdd As TELTANORComboBox, Optional ByVal f As System.Drawing.Font = Nothing) As Integer
         If f Is Nothing Then f = qdd.Font
-        Dim g As Graphics = qdd.CreateGraphics
+        Using g As Graphics = qdd.CreateGraphics
         Dim s As String
         Dim sf As SizeF
         Dim w As Single
@@ -1223,11 +1224,12 @@ Module modGlobal
             If sf.Width > w Then w = sf.Width
         Next
         Return CInt(w)
+        End Using
     End Function
 
     Friend Function GetLongestItem(ByVal cbo As ComboBox, Optional ByVal f As System.Drawing.Font = Nothing) As Integer
         If f Is Nothing Then f = cbo.Font
-        Dim g As Graphics = cbo.CreateGraphics
+        Using g As Graphics = cbo.CreateGraphics
         Dim s As String
         Dim sf As SizeF
         Dim w As Single
@@ -1237,6 +1239,7 @@ Module modGlobal
             If sf.Width > w Then w = sf.Width
         Next
         Return CInt(w)
+        End Using
     End Function
 
     Friend Function GetLongestItem(ByVal qdd As TELTANORComboBox, ByVal tbl As DataTable, Optional ByVal ColumnName As String = "", Optional ByVal ColumnIndex As Integer = 0, Optional ByVal f As System.Drawing.Font = Nothing) As Integer
@@ -1250,7 +1253,7 @@ Module modGlobal
             End If
 
             If f Is Nothing Then f = qdd.Font
-            Dim g As Graphics = qdd.CreateGraphics
+            Using g As Graphics = qdd.CreateGraphics
             Dim s As String
             Dim sf As SizeF
             For i As Integer = 0 To tbl.Rows.Count - 1
@@ -1261,6 +1264,7 @@ Module modGlobal
                     If sf.Width > w Then w = sf.Width
                 End If
             Next
+            End Using
         Catch ex As Exception
             Return 0
         End Try
@@ -1629,8 +1633,8 @@ Module modGlobal
         Dim theDistrict As New TELTANORSystem.Databases.GLDSYS.DISTRICT
 
         Try
-            If _PERPAYDistrictsDictionary.ContainsKey(Di) Then
-                theDistrict = CType(_PERPAYDistrictsDictionary.Item(Di), TELTANORSystem.Databases.GLDSYS.DISTRICT)
+            If _GLDSYSDistrictRecordsDictionary.ContainsKey(Di) Then
+                theDistrict = _GLDSYSDistrictRecordsDictionary.Item(Di)
                 booFetchingDistrict = False
                 Return theDistrict
             End If
@@ -1644,7 +1648,7 @@ Module modGlobal
         Try
             If theDistrict.GlDiNo IsNot Nothing AndAlso
                theDistrict.YrNo IsNot Nothing AndAlso
-               Not _PERPAYDistrictsDictionary.ContainsKey(theDistrict.GlDiNo & theDistrict.YrNo) Then _PERPAYDistrictsDictionary.Add(theDistrict.GlDiNo & theDistrict.YrNo, theDistrict)
+               Not _GLDSYSDistrictRecordsDictionary.ContainsKey(theDistrict.GlDiNo & theDistrict.YrNo) Then _GLDSYSDistrictRecordsDictionary.Add(theDistrict.GlDiNo & theDistrict.YrNo, theDistrict)
         Catch ex As Exception
         End Try
 
