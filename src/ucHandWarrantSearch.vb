@@ -204,7 +204,7 @@ Public Class ucHandWarrantSearch
             End If
         End If
 
-        If qdtEndDate.DateOnScreen < qdtStartDate.DateOnScreen Then
+        If Not isZeroDate(qdtEndDate.DateOnScreen) AndAlso qdtEndDate.DateOnScreen < qdtStartDate.DateOnScreen Then
             DisplayStatusInMainForm("'Date from' value should be less/equal to 'Date to'")
             qdtStartDate.Focus()
             Return False
@@ -310,7 +310,7 @@ Public Class ucHandWarrantSearch
         With cmbFY
             .Items.Clear()
             .AddItem("", "")
-            Dim idx As Integer = 0
+            Dim idx As Integer = 1
             For Each yr In fy
                 .AddItem(yr, yr)
                 If (yr = UserSecurityManager.USERSEC_CHGFY.LogonYear.ToString) Then
@@ -384,15 +384,15 @@ Public Class ucHandWarrantSearch
         Dim dist As String = CurrDist
         Dim year4 As String = CurrFY
 
-        If (dist = "") Then dist = TELTANORClass.UserDiNo
+        If (Trim(dist) = "") Then dist = TELTANORClass.UserDiNo
         If (year4 = "") Then year4 = getFullYear(TELTANORClass.UserYear)
 
         If (_frmWARAPH Is Nothing OrElse _frmWARAPH.IsDisposed) Then
-            _frmWARAPH = New frmWARAPH(Me, CurrDist, CurrFY, Nothing)
+            _frmWARAPH = New frmWARAPH(Me, dist, year4, Nothing)
         Else
             With _frmWARAPH
-                .CurrDist = CurrDist
-                .CurrFY = CurrFY
+                .CurrDist = dist
+                .CurrFY = year4
                 ' Passing a Nothing record makes the form start blank for a new warrant.
                 .CurrWarrantRecord = Nothing
             End With
@@ -674,10 +674,10 @@ Public Class ucHandWarrantSearch
 
             Dim delp As New WarrantManager.DeleteHandWarrantParms
             With delp
-                ' The delete uses the district and year currently held in CurrDist and CurrFY, not
-                ' the values shown in the row.
-                .Year4 = CurrFY
-                .DiNo = CurrDist
+                ' The delete uses the district and year of the selected warrant record, not the
+                ' values currently held in CurrDist and CurrFY.
+                .Year4 = getFullYear(CurrWarrant.Value.YrNo)
+                .DiNo = CurrWarrant.Value.DiNo
                 .WarrantNo = CurrWarrant.Value.No
             End With
 
