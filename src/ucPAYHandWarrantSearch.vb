@@ -377,7 +377,7 @@ Public Class ucPAYHandWarrantSearch
             .Items.Clear()
             ' The blank first item stands for all years.
             .AddItem("", "")
-            Dim i As Integer = 0
+            Dim i As Integer = 1
             For Each year As String In years
                 .AddItem(year, year)
                 If year = USERSEC_CHGFY.LogonYear.ToString() Then selectedindex = i
@@ -720,8 +720,8 @@ Public Class ucPAYHandWarrantSearch
         For i% = 0 To idxStore - 1
             CurrWarrant = SelectedWarrantObjects(i)
             Dim dpparams As New WarrantManager.DeleteHandWarrantParms
-            dpparams.Year4 = CurrFY
-            dpparams.DiNo = CurrDist
+            dpparams.Year4 = getFullYear(CurrWarrant.Value.YrNo)
+            dpparams.DiNo = CurrWarrant.Value.DiNo
             dpparams.WarrantNo = CurrWarrant.Value.No
             Dim response As WarrantManager.DeleteWarrantResponse = WarrantManager.DeleteWarrant(_MySocketProxy, dpparams)
             _mainForm.DisplayStatus(response.ToString)
@@ -913,7 +913,7 @@ Public Class ucPAYHandWarrantSearch
                 Case "***-**-****"
                     fmtssn = "***-**-****"
                 Case "***-**-####"
-                    If sbFormat.Length = 9 Then fmtssn = "***-**-" & sbFormat.ToString(6, 4)
+                    If sbFormat.Length = 9 Then fmtssn = "***-**-" & sbFormat.ToString(5, 4)
                 Case Else
                     If sbFormat.Length = 9 Then fmtssn = sbFormat.ToString(0, 3) & "-" & sbFormat.ToString(3, 2) & "-" & sbFormat.ToString(5, 4)
             End Select
