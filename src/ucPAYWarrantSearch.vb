@@ -195,7 +195,7 @@ Public Class ucPAYWarrantSearch
             End If
         End If
 
-        If qdtEndDate.DateOnScreen < qdtStartDate.DateOnScreen Then
+        If Not isZeroDate(qdtEndDate.DateOnScreen) AndAlso qdtEndDate.DateOnScreen < qdtStartDate.DateOnScreen Then
             DisplayStatusInMainForm("'Date from' value should be less/equal to 'Date to'")
             qdtStartDate.Focus()
             Return False
@@ -733,7 +733,7 @@ Public Class ucPAYWarrantSearch
                 If temp.Length <> 9 Then
                     Exit Function
                 Else
-                    Return "***-**-" & temp.ToString(6, 4)
+                    Return "***-**-" & temp.ToString(5, 4)
                 End If
 
             Case Else
