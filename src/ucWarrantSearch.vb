@@ -531,15 +531,16 @@ Public Class ucWarrantSearch
             If Me.cmbDistrict.Enabled AndAlso Me.cmbDistrict.Editable Then
                 ' District has been enabled from Class 0 Users, retrieve from presets
                 SelectItemByString(Me.cmbDistrict, _currPresets.di, True, True, -1)
-                ' Status is enabled for all users
-                If Me.cmbStatus.Editable Then
-                    If Not Trim(_currPresets.status) = "" Then
-                        SelectItemByString(Me.cmbStatus, _currPresets.status, True, True, -1)
-                    End If
-                End If
             Else
                 ' District from User saved Last Values 
                 SelectItemByString(Me.cmbDistrict, _currDist, True, True, -1)
+            End If
+
+            ' Status is enabled for all users
+            If Me.cmbStatus.Editable Then
+                If Not Trim(_currPresets.status) = "" Then
+                    SelectItemByString(Me.cmbStatus, _currPresets.status, True, True, -1)
+                End If
             End If
 
             If Me.cmbFY.Enabled AndAlso Me.cmbFY.Editable Then
