@@ -1117,7 +1117,7 @@ Public NotInheritable Class GlobalServerCalls
     Private Shared Sub ProcessGetWarrantPAYPDFList(sender As Object, ByRef MH As TELTANORSocketProxy.MessageHeaderNET, strInfo As String, ServerReqStatus As TELTANORSocketProxy.ServerRequestStatus)
 
         'warr 12 01 retrieves warrant paypdf list
-        If (MH.strCmd = "12") Or (MH.strOption = "01") Then
+        If (MH.strCmd = "12") And (MH.strOption = "01") Then
             Try
                 _IsProcessing = True
                 _IsSearching = False
@@ -1207,7 +1207,7 @@ Public NotInheritable Class GlobalServerCalls
     Private Shared Sub ProcessGetWarrantAPYPDFList(sender As Object, ByRef MH As TELTANORSocketProxy.MessageHeaderNET, strInfo As String, ServerReqStatus As TELTANORSocketProxy.ServerRequestStatus)
 
         'warr 12 02 retrieves warrant APYPDF list
-        If (MH.strCmd = "12") Or (MH.strOption = "02") Then
+        If (MH.strCmd = "12") And (MH.strOption = "02") Then
             Try
                 _IsProcessing = True
                 _IsSearching = False
@@ -1553,7 +1553,7 @@ Public NotInheritable Class GlobalServerCalls
     Private Shared Sub ProcessGetWarrantPAYPDF(sender As Object, ByRef MH As TELTANORSocketProxy.MessageHeaderNET, strInfo As String, ServerReqStatus As TELTANORSocketProxy.ServerRequestStatus)
 
         'warr 12 03 retrieves warrant paypdf
-        If (MH.strCmd = "12") Or (MH.strOption = "03") Then
+        If (MH.strCmd = "12") And (MH.strOption = "03") Then
             Try
                 _IsProcessing = True
                 _IsSearching = False
@@ -1698,7 +1698,7 @@ Public NotInheritable Class GlobalServerCalls
     Private Shared Sub ProcessGetWarrantAPYPDF(sender As Object, ByRef MH As TELTANORSocketProxy.MessageHeaderNET, strInfo As String, ServerReqStatus As TELTANORSocketProxy.ServerRequestStatus)
 
         'warr 12 03 retrieves warrant apypdf
-        If (MH.strCmd = "12") Or (MH.strOption = "03") Then
+        If (MH.strCmd = "12") And (MH.strOption = "03") Then
             Try
                 _IsProcessing = True
                 _IsSearching = False
@@ -3353,7 +3353,7 @@ Public NotInheritable Class GlobalServerCalls
     Private Shared Sub ProcessValidatePayAccount(sender As Object, ByRef MH As TELTANORSocketProxy.MessageHeaderNET, strInfo As String, ServerReqStatus As TELTANORSocketProxy.ServerRequestStatus)
 
         'warr 10 08 validates pay account
-        If (MH.strCmd = "10") Or (MH.strOption = "08") Then
+        If (MH.strCmd = "10") And (MH.strOption = "08") Then
             Try
                 _IsProcessing = True
                 _IsSearching = False
@@ -3432,7 +3432,7 @@ Public NotInheritable Class GlobalServerCalls
     Private Shared Sub ProcessGetPayrollMaster(sender As Object, ByRef MH As TELTANORSocketProxy.MessageHeaderNET, strInfo As String, ServerReqStatus As TELTANORSocketProxy.ServerRequestStatus)
 
         'hrpa command 04 option 30 retrieves disbursement master
-        If (MH.strCmd = "04") Or (MH.strOption = "30") Then
+        If (MH.strCmd = "04") And (MH.strOption = "30") Then
             Try
                 _IsProcessing = True
                 _IsSearching = False
@@ -3520,7 +3520,7 @@ Public NotInheritable Class GlobalServerCalls
     Private Sub ProcessGetPERPAY(sender As Object, ByRef MH As TELTANORSocketProxy.MessageHeaderNET, strInfo As String, ServerReqStatus As TELTANORSocketProxy.ServerRequestStatus)
 
         'hrpa command 10 option 02 retrieves the PER_PAY record
-        If (MH.strCmd = "10") Or (MH.strOption = "02") Then
+        If (MH.strCmd = "10") And (MH.strOption = "02") Then
             Try
                 _IsProcessing = True
                 _IsSearching = False
@@ -3789,7 +3789,7 @@ Public NotInheritable Class GlobalServerCalls
     Private Shared Sub ProcessGetPayScheduleCode(sender As Object, ByRef MH As TELTANORSocketProxy.MessageHeaderNET, strInfo As String, ServerReqStatus As TELTANORSocketProxy.ServerRequestStatus)
 
         'pctsub 12 05 retrieves pay schedule codes
-        If (MH.strCmd = "12") Or (MH.strOption = "05") Then
+        If (MH.strCmd = "12") And (MH.strOption = "05") Then
             Try
                 _IsProcessing = True
                 _IsSearching = False

@@ -1740,7 +1740,7 @@ Public Class WarrantManager
     Dim records() As String
 
     ' Handle only these commands
-    If (MH.strCmd = STR_05) Or (MH.strOption = STR_02) Then
+    If (MH.strCmd = STR_05) And (MH.strOption = STR_02) Then
       Try
         ' Indicate processing.
         _IsProcessing = True
