@@ -63,6 +63,7 @@ Public NotInheritable Class GlobalServerCalls
         EntryPoint._SCB.ResetRecords()
 
         AddHandler EntryPoint._SCB.NotifyReceiveComplete, AddressOf ProcessGetResolvedAcctClassFromPseudoCode
+        RemoveHandler EntryPoint._SCB.NotifyServerTimeout, AddressOf HandleTimeout
         AddHandler EntryPoint._SCB.NotifyServerTimeout, AddressOf HandleTimeout
 
         _getResolvedAcctClassFromPseudoCodeResult = Nothing
@@ -441,6 +442,7 @@ Public NotInheritable Class GlobalServerCalls
         EntryPoint._SCB.ResetRecords()
 
         AddHandler EntryPoint._SCB.NotifyReceiveComplete, AddressOf ProcessGetSoftwareDate
+        RemoveHandler EntryPoint._SCB.NotifyServerTimeout, AddressOf HandleTimeout
         AddHandler EntryPoint._SCB.NotifyServerTimeout, AddressOf HandleTimeout
 
         _IsProcessing = True
@@ -1939,6 +1941,7 @@ Public NotInheritable Class GlobalServerCalls
         EntryPoint._SCB.SuppressStatus = True
 
         AddHandler EntryPoint._SCB.NotifyReceiveComplete, AddressOf ProcessGetVendorRecord
+        RemoveHandler EntryPoint._SCB.NotifyServerTimeout, AddressOf HandleTimeout
         AddHandler EntryPoint._SCB.NotifyServerTimeout, AddressOf HandleTimeout
 
         ' The result is cleared before sending, so Nothing is returned when no record comes back.
@@ -2133,6 +2136,7 @@ Public NotInheritable Class GlobalServerCalls
         EntryPoint._SCB.ResetRecords()
 
         AddHandler EntryPoint._SCB.NotifyReceiveComplete, AddressOf ProcessGetVendorHoldMessageInfo
+        RemoveHandler EntryPoint._SCB.NotifyServerTimeout, AddressOf HandleTimeout
         AddHandler EntryPoint._SCB.NotifyServerTimeout, AddressOf HandleTimeout
 
         _IsProcessing = True
@@ -2547,6 +2551,7 @@ Public NotInheritable Class GlobalServerCalls
         EntryPoint._SCB.SuppressStatus = True
 
         AddHandler EntryPoint._SCB.NotifyReceiveComplete, AddressOf ProcessGetVendorAddtlAddressRecords
+        RemoveHandler EntryPoint._SCB.NotifyServerTimeout, AddressOf HandleTimeout
         AddHandler EntryPoint._SCB.NotifyServerTimeout, AddressOf HandleTimeout
 
         _IsSearching = True
@@ -2626,6 +2631,7 @@ Public NotInheritable Class GlobalServerCalls
         EntryPoint._SCB.ResetRecords()
 
         AddHandler EntryPoint._SCB.NotifyReceiveComplete, AddressOf ProcessGetDefaultDiscountPercentage
+        RemoveHandler EntryPoint._SCB.NotifyServerTimeout, AddressOf HandleTimeout
         AddHandler EntryPoint._SCB.NotifyServerTimeout, AddressOf HandleTimeout
 
         _IsProcessing = True
@@ -3009,6 +3015,7 @@ Public NotInheritable Class GlobalServerCalls
         EntryPoint._SCB.ResetRecords()
         EntryPoint._SCB.SuppressStatus = True
         AddHandler EntryPoint._SCB.NotifyReceiveComplete, AddressOf ProcessGetAdditionalAcctClassValidationInfo
+        RemoveHandler EntryPoint._SCB.NotifyServerTimeout, AddressOf HandleTimeout
         AddHandler EntryPoint._SCB.NotifyServerTimeout, AddressOf HandleTimeout
 
         _IsProcessing = True
