@@ -577,13 +577,11 @@ Public Class frmWARAPC
                 .Append(", ")
             End If
             ' With no state, the trailing ", " after the city is removed, so city X with zip Z
-            ' gives "X Z". If the city is also blank, the last two characters already appended are
-            ' removed instead. A builder shorter than two characters throws here and the error is
-            ' ignored.
+            ' gives "X Z".
             If Not String.IsNullOrEmpty(Trim(Me.CurrDWarrantAddressRecord.Value.VeState)) Then
                 .Append(Me.CurrDWarrantAddressRecord.Value.VeState.Trim)
                 .Append(" ")
-            Else
+            ElseIf Not String.IsNullOrEmpty(Trim(Me.CurrDWarrantAddressRecord.Value.VeCity)) Then
                 Try
                     .Remove(.Length - 2, 2)
                     .Append(" ")

@@ -143,15 +143,12 @@ Partial Public Class frmWARAPH
                 .Append(", ")
             End If
 
-            ' When the state is blank, the last two characters are dropped and a space is put
-            ' in their place. After a city these two characters are its ", ". With no city
-            ' they are the line break after the last address line. If fewer than two
-            ' characters have been written, Remove throws, the exception is caught and no
-            ' space is added.
+            ' When the state is blank after a city, its trailing ", " is dropped and a space is
+            ' put in its place.
             If Not String.IsNullOrEmpty(Trim(CurrDWarrantAddressRecord.Value.VeState)) Then
                 .Append(CurrDWarrantAddressRecord.Value.VeState.Trim)
                 .Append(" ")
-            Else
+            ElseIf Not String.IsNullOrEmpty(Trim(CurrDWarrantAddressRecord.Value.VeCity)) Then
                 Try
                     .Remove(.Length - 2, 2) 'Remove the ", " that was appended in the City block above
                     .Append(" ")

@@ -725,13 +725,10 @@ Public Class frmWARPYC
                 If Not String.IsNullOrEmpty(Trim(Me.CurrDWarrantAddressRecord.Value.VeState)) Then
                     Call .Append(Me.CurrDWarrantAddressRecord.Value.VeState.Trim)
                     Call .Append(" ")
-                Else
+                ElseIf Not String.IsNullOrEmpty(Trim(Me.CurrDWarrantAddressRecord.Value.VeCity)) Then
                     Try
                         ' When the state is empty, this drops the trailing ", " left after the
-                        ' city. If the city was also empty, the two characters removed are the
-                        ' line break after the last address line, so the zip follows that line
-                        ' after a space. On an empty builder, Remove throws and the Try leaves the
-                        ' text unchanged.
+                        ' city.
                         .Remove(.Length - 2, 2)
                         Call .Append(" ")
                     Catch ex As Exception
