@@ -328,8 +328,8 @@ Partial Public Class frmWARAPH
 
             DisplayStatus("Saving ...")
 
-            ' msg stays empty when AddWarrant throws, or when it fails while both result flags
-            ' are true. In that case an empty message is shown.
+            ' msg stays empty when AddWarrant fails while both result flags are true. In that case
+            ' an empty message is shown.
             Dim msg As String = ""
             Try
                 AddWarrant()
@@ -344,6 +344,7 @@ Partial Public Class frmWARAPH
                     End If
                 End If
             Catch ex As Exception
+                msg = "Add Hand Warrant failed: " & ex.Message
             End Try
 
             DisplayStatus(msg)

@@ -327,10 +327,11 @@ Partial Public Class frmWARPYH
             GetData()
             DisplayStatus("Saving ...")
             Try
-                ' Exceptions are swallowed here. Whether the add worked is judged only by
+                ' An exception is reported here. Whether the add worked is judged only by
                 ' _AddSucceeded.
                 AddWarrant()
             Catch ex As Exception
+                MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
 
             If _AddSucceeded Then
