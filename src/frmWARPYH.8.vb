@@ -663,6 +663,7 @@ Partial Public Class frmWARPYH
                     ' unchanged and the next call retries.
                     _PayTypesDiFY = CurrDist & CurrFY
                 Catch ex As Exception
+                    PayTypes = New TELTANORSystem.Databases.PERPAY.M_PAY_TYPE() {}
                 End Try
             End If
         End If
