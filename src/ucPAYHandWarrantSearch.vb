@@ -168,7 +168,7 @@ Public Class ucPAYHandWarrantSearch
             Exit Sub
         End If
 
-        frmWARPYH.Neww(Nothing, CurrWarrant.Value.DiNo, CurrWarrant.Value.YrNo, CurrWarrant)
+        If Not frmWARPYH.Neww(Nothing, CurrWarrant.Value.DiNo, CurrWarrant.Value.YrNo, CurrWarrant) Then Exit Sub
         If addmode Then
             frmWARPYH.DisplayData(CurrWarrant, DATA_FORM_MODE.IS_NEW)
         Else
