@@ -496,6 +496,9 @@ Public Class frmViewWarrantAPYPdf
                 Case "PrintScreen"
                     PrintForm(Me)
                     Exit Sub
+                Case "ShowStatus"
+                    TELTANORGlobal.ShowStatus("Client server activity")
+                    Exit Sub
                 Case "Reset"
                     ClearScreen()
                     Exit Sub

@@ -480,13 +480,14 @@ Public Class frmViewWarrantPAYPdf
         If sendr IsNot Nothing Then
             ' Mid from position 4 drops the three-letter "tsm" or "tsb" prefix, so a menu item and
             ' its toolbar button share one case ("tsbGetList" becomes "GetList"). Renaming a
-            ' control changes which case it hits. "ShowStatus" matches no case and does nothing
-            ' here.
+            ' control changes which case it hits.
             Select Case Mid(sendr.Name, 4)
                 Case "Close"
                     Me.Close()
                 Case "PrintScreen"
                     PrintForm(Me)
+                Case "ShowStatus"
+                    TELTANORGlobal.ShowStatus("Client server activity")
                 Case "Reset"
                     Me.ClearScreen()
                 Case "Search"
