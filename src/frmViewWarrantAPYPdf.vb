@@ -83,6 +83,7 @@ Public Class frmViewWarrantAPYPdf
         End Set
     End Property
     Private _Warrantlist() As GlobalServerCalls.WarrantAPYPDFList
+    Private _WarrantlistVendor As String = ""
     Private ReadOnly Property Description As String
         Get
             If (_referenceNode Is Nothing) Then
@@ -326,6 +327,7 @@ Public Class frmViewWarrantAPYPdf
         ' The server call runs on the UI thread. The progress bar is shown before the call and
         ' queued to hide after it.
         _Warrantlist = GlobalServerCalls.GetWarrantAPYPDFLists(EntryPoint._MySocketProxy, mycol)
+        _WarrantlistVendor = mycol.Vendor
         CloseProgress()
 
         Try
@@ -384,9 +386,9 @@ Public Class frmViewWarrantAPYPdf
                 With dbInPDFParams
                     .District = Me.cboDistricts.Text
                     .DocumentID = warr.DocumentID
-                    ' The vendor number is read from the screen at view time, so edits made after
-                    ' the search are sent.
-                    .VendorNumber = Trim(qtbSSN.Text)
+                    ' The vendor number is the one used when the list was fetched. Later edits to
+                    ' the box are not sent.
+                    .VendorNumber = _WarrantlistVendor
                     .WarrantNumber = warr.WarrantNumber
                 End With
 
@@ -447,6 +449,7 @@ Public Class frmViewWarrantAPYPdf
                     bDisplayOK = True
                 Catch exconv As Exception
                     bDisplayOK = False
+                    DisplayStatus("could not write file: " & PDF & " (" & exconv.Message & ")")
                 End Try
             End If
         End If
