@@ -279,6 +279,8 @@ Partial Public Class frmWAR910
             qcbWarrantsToProcess.SelectedIndex = -1
             qcbSortOption.SelectedIndex = -1
             tsmRetainParameters.Checked = True
+            tsmClearOnExit.Checked = False
+            CurrPresets.RetainPresets = tsmRetainParameters.Checked
             qtbReportTitle.Text = ""
             qtbDDPrefix.Text = ""
             qtbDDRangeFrom.Text = ""

@@ -295,6 +295,8 @@ Partial Public Class frmWAR920
             qcbSortOption.SelectedIndex = -1
             ' Retain-parameters is switched on after a reset, not off.
             tsmRetainParameters.Checked = True
+            tsmClearOnExit.Checked = False
+            CurrPresets.RetainPresets = tsmRetainParameters.Checked
 
             qtbReportTitle.Text = ""
             qtbDDPrefix.Text = ""
