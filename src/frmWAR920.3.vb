@@ -363,7 +363,7 @@ Partial Public Class frmWAR920
         If str.Trim = "" Then
             qtb.Text = ""
 
-        ElseIf IsNumeric(str) Then
+        ElseIf System.Text.RegularExpressions.Regex.IsMatch(str.Trim, "^[0-9]+$") Then
 
             ' The length test uses the untrimmed text, while the padding uses the trimmed value.
             ' Entries of 8 or more characters are left unchanged.
