@@ -194,7 +194,7 @@ Public Class ucWarrantSearch
             Return False
         End If
 
-        If qdtEndDate.DateOnScreen < qdtStartDate.DateOnScreen Then
+        If Not isZeroDate(qdtEndDate.DateOnScreen) AndAlso qdtEndDate.DateOnScreen < qdtStartDate.DateOnScreen Then
             DisplayStatusInMainForm("'Date from' value should be less/equal to 'Date to'")
             qdtStartDate.Focus()
             Return False
