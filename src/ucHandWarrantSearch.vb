@@ -147,11 +147,11 @@ Public Class ucHandWarrantSearch
 
         ' A single detail form is reused and is recreated only after it has been disposed.
         If (_frmWARAPH Is Nothing OrElse _frmWARAPH.IsDisposed) Then
-            _frmWARAPH = New frmWARAPH(Me, CurrDist, CurrFY, CurrWarrant)
+            _frmWARAPH = New frmWARAPH(Me, CurrWarrant.Value.DiNo, getFullYear(CurrWarrant.Value.YrNo), CurrWarrant)
         Else
             With _frmWARAPH
-                .CurrDist = CurrDist
-                .CurrFY = CurrFY
+                .CurrDist = CurrWarrant.Value.DiNo
+                .CurrFY = getFullYear(CurrWarrant.Value.YrNo)
                 .CurrWarrantRecord = CurrWarrant
             End With
         End If
