@@ -1993,6 +1993,7 @@ Partial Public Class Employee
                                     If Not SuppressProgressForEmpData Then
                                         ShowProgress(ApplicationFriendlyName, "No perpay records found", 15)
                                     End If
+                                    _PerPay = New PERPAY.PER_PAY(Nothing)
                                     _WaitingForPayrollMaster = True
                                     _WaitingForPerPay = False
                                     _SearchSocket.SendCommand(New ServerCommandInfo(_SearchSocket.TaskInfo, CMD04, OPT30, OPT00, "N", _SearchSocket.CommandInfo.Message))
@@ -2014,6 +2015,7 @@ Partial Public Class Employee
                                 If Not SuppressProgressForEmpData Then
                                     ShowProgress(ApplicationFriendlyName, "No perpay records found", 15)
                                 End If
+                                _PerPay = New PERPAY.PER_PAY(Nothing)
                                 _WaitingForPayrollMaster = True
                                 _WaitingForPerPay = False
                                 _SearchSocket.SendCommand(New ServerCommandInfo(_SearchSocket.TaskInfo, CMD04, OPT30, OPT00, "N", _SearchSocket.CommandInfo.Message))
