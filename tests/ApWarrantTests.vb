@@ -71,6 +71,11 @@ Public Class ApWarrantTests
         search.qdtEndDate.Value = #1/1/2026#
         search.PerformSearch()
         Assert.Equal("'Date from' value should be less/equal to 'Date to'", status())
+        ' With no end date the search covers the start date alone (none paid on 2/4/2026).
+        search.qdtStartDate.Value = #2/4/2026#
+        search.qdtEndDate.ClearDate()
+        search.PerformSearch()
+        Assert.Equal("No warrant records found", status())
 
         search.qdtStartDate.ClearDate()
         search.qdtEndDate.ClearDate()

@@ -62,6 +62,38 @@ Public Class HandWarrantTests
         Assert.False(WarrantManager.DeleteWarrant(EntryPoint._MySocketProxy, delete).IsOK)
     End Sub
 
+    <Fact>
+    Public Sub SearchByDatePaidAloneThenDeleteTakesTheWarrantsOwnDistrict()
+        Dim header As New WarrantManager.WarrantRecord()
+        header.Value = New GLDSYS.WARRANT("") With {.No = "00790003", .DiNo = "05", .YrNo = "26", .DatePaid = #3/18/2026#,
+            .Desc = "FIELD TRIP", .VeNo = "000103", .Name = "BRIGHT PATH CONSULTING LLC", .Status = "O", .Amount = 90,
+            .ReissueNo = "00000000", .Ssn = "000000000"}
+        For Each no In {"00790003", "00790004"}
+            header.Value.No = no
+            Assert.True(WarrantManager.AddHANDWarrant(EntryPoint._MySocketProxy, header, {Line("0100000111010004300001", "90.00", "BUS")},
+                                                      New WarrantManager.AddHANDWarrantAddressRecord With {.VendorAddressNo = "00"}))
+        Next
+        ApWarrantTests.NewSearchControl()
+        Dim panel As New ucHandWarrantSearch()
+        Dim host As New Form()
+        host.Controls.Add(panel)
+        host.CreateControl()
+        panel.CreateControl()
+        Dim status As Func(Of String) = Function() EntryPoint._mainForm.tslStatus.Text
+
+        ' The logon year is preselected, and a date paid with no end date finds that day.
+        modGlobal.SelectItemByTag(panel.cmbDistrict, "05")
+        panel.qdtStartDate.Value = #3/18/2026#
+        panel.PerformSearch()
+        Assert.Equal("2 warrant records found", status())
+        ' The delete goes to the warrant's district, whatever the district box now shows.
+        panel.grdSearchResults.Rows(0).Selected = True
+        modGlobal.SelectItemByTag(panel.cmbDistrict, "01")
+        panel.DeleteSelectedWarrant()
+        Assert.Equal("Warrant successfully deleted", status())
+        Assert.Equal("D", Search("00790003").Warrants.Single().Value.Status)
+    End Sub
+
     ''' <summary>
     ''' A blank hand-warrant screen in add mode (as the search control's Add opens it) on a writable
     ''' WARAPH node, with date paid, description and one account line filled in.

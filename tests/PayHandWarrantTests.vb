@@ -143,6 +143,10 @@ Public Class PayHandWarrantTests
         Dim refused = WarrantManager.InitializeWarrants(EntryPoint._MySocketProxy, "12", "25")
         Assert.False(refused.Valid)
         Assert.Equal("Payroll hand warrants are not set up for district 12 fiscal year 25", refused.ErrMsg)
+
+        ' The pay schedule codes are those of the year asked for; year 24 has none.
+        Assert.Contains("BEN12", GlobalServerCalls.GetPayScheduleCodes(EntryPoint._HRSocketProxy, "2026").Select(Function(c) Trim(c.Code)))
+        Assert.Empty(GlobalServerCalls.GetPayScheduleCodes(EntryPoint._HRSocketProxy, "2024"))
     End Sub
 
     <Fact>
@@ -211,6 +215,13 @@ Public Class PayHandWarrantTests
             Click(form, "btnAddEntry_Click")
             Assert.Equal("Reporting Period control not established.  ", form.SSManager.MessagePanel.Text)
             form.qtbRptMo.Text = "03"
+            ' AC above 30 takes STRS service dates as MMDDYY digits.
+            form.qtbAC.Text = "31"
+            form.qtbSvcBegin.Text = "01-01-26"
+            Click(form, "btnAddEntry_Click")
+            Assert.Equal("If AC > 30 Svc Begin format is MMDDYY.  ", form.SSManager.MessagePanel.Text)
+            form.qtbAC.Text = "10"
+            form.qtbSvcBegin.Text = ""
             Click(form, "btnAddEntry_Click")
             Assert.Equal(1, form.qgFinancialAccounts.RowCount)
         End Using

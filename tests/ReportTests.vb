@@ -126,6 +126,7 @@ Public Class ReportTests
         Dim presets = WarrantPresets.DefaultWarrantPresets
         presets.WAR400.ReportTitle = "PRESET TITLE"
         presets.WAR400.DateEnteredStart = #10/1/2026#
+        presets.WAR400.DatePaidStart = #10/2/2026#
         presets.WAR400.WarrantFrom = "00000042"
         presets.WAR910.ReportTitle = "PAY ACCOUNTING PRESET"
         presets.WAR910.SSN1 = "123456789"
@@ -136,6 +137,10 @@ Public Class ReportTests
         presets.ClearPreset("WAR400")
         presets.ClearPreset("WAR910")
         Assert.NotEqual(war400Saved, presets.WAR400.ConvertToString())
+        Assert.Equal(Date.MinValue, presets.WAR400.DatePaidStart)
+        presets.WAR911.ReportTitle = "UNCLAIMED"
+        presets.ClearPreset("WAR911")
+        Assert.Equal(Space(30), presets.WAR911.ReportTitle)
         LoadSettings()
         Assert.Equal(war400Saved, QSSXDSProxy.SettingValue("GENERAL", "WAR400", Nothing))
         presets.GetPresets()
@@ -181,6 +186,9 @@ Public Class ReportTests
             war910.qtbDDPrefix.Text = "4"
             Assert.False(Validate(war910.qtbDDPrefix))
             Assert.Equal("Direct deposit prefix incomplete", StatusOf(war910))
+            war910.qtbWarrant2.Text = "-12"
+            Assert.False(Validate(war910.qtbWarrant2))
+            Assert.Equal("Warrant number must be numeric", StatusOf(war910))
         End Using
         Using war920 As New frmWAR920(Nothing, New ReportRequest With {.RepName = "WAR920"})
             war920.qcbSortOption.SelectItemByTag("1")
@@ -198,6 +206,8 @@ Public Class ReportTests
             Assert.Equal("Please enter the history filename", StatusOf(war920))
             war920.qtbHistoryFilename.Text = "HIST2026.DAT"
             Assert.True(war920.ValidateData())
+            war920.qtbWarrant2.Text = "1.5"
+            Assert.False(Validate(war920.qtbWarrant2))
         End Using
     End Sub
 
