@@ -327,7 +327,7 @@ Friend Class WarrantPresets
 			WType = Space(1)
 		End Sub
 
-		Private _retainPresets As Boolean = True 'VB-108 Always set to TRUE
+		Private _retainPresets As Boolean = True 'Always set to TRUE
 		Public Property RetainPresets As Boolean
 			Get
 				Return _retainPresets
@@ -447,7 +447,7 @@ Friend Class WarrantPresets
 			WarrantTo = Space(8)
 		End Sub
 
-		Private _retainPresets As Boolean = True 'VB-246 Always set to TRUE
+		Private _retainPresets As Boolean = True 'Always set to TRUE
 		Public Property RetainPresets As Boolean
 			Get
 				Return _retainPresets
@@ -610,7 +610,7 @@ Friend Class WarrantPresets
             SelectBy = Space(1)
 		End Sub
 
-		Private _retainPresets As Boolean = True 'VB-246 Always set to TRUE
+		Private _retainPresets As Boolean = True 'Always set to TRUE
 		Public Property RetainPresets As Boolean
 			Get
 				Return _retainPresets
@@ -728,7 +728,7 @@ Friend Class WarrantPresets
 			EndingDate = Nothing
 		End Sub
 
-		Private _retainPresets As Boolean = True 'VB-246 Always set to TRUE
+		Private _retainPresets As Boolean = True 'Always set to TRUE
 		Public Property RetainPresets As Boolean
 			Get
 				Return _retainPresets
@@ -852,7 +852,7 @@ Friend Class WarrantPresets
             SelectBy = Space(1)
 		End Sub
 
-		Private _retainPresets As Boolean = True 'VB-246 Always set to TRUE
+		Private _retainPresets As Boolean = True 'Always set to TRUE
 		Public Property RetainPresets As Boolean
 			Get
 				Return _retainPresets
@@ -967,7 +967,7 @@ Friend Class WarrantPresets
             SelectBy = Space(1)
 		End Sub
 
-		Private _retainPresets As Boolean = True 'VB-248 Always set to TRUE
+		Private _retainPresets As Boolean = True 'Always set to TRUE
 		Public Property RetainPresets As Boolean
 			Get
 				Return _retainPresets
@@ -1217,7 +1217,7 @@ Friend Class WarrantPresets
         Public Property SSN11 As String = Space(9)
         Public Property SSN12 As String = Space(9)
 
-        Private _retainPresets As Boolean = True 'VB-246 Always set to TRUE
+        Private _retainPresets As Boolean = True 'Always set to TRUE
         Public Property RetainPresets As Boolean
             Get
                 Return _retainPresets
@@ -1389,7 +1389,7 @@ Friend Class WarrantPresets
             EndingDate = Nothing
         End Sub
 
-		Private _retainPresets As Boolean = True 'VB-246 Always set to TRUE
+		Private _retainPresets As Boolean = True 'Always set to TRUE
 		Public Property RetainPresets As Boolean
 			Get
 				Return _retainPresets
@@ -1636,7 +1636,7 @@ Friend Class WarrantPresets
         Public Property SSN11 As String = Space(9) '253-9
         Public Property SSN12 As String = Space(9) '262-9
 
-        Private _retainPresets As Boolean = True 'VB-246 Always set to TRUE
+        Private _retainPresets As Boolean = True 'Always set to TRUE
         Public Property RetainPresets As Boolean
             Get
                 Return _retainPresets
@@ -1857,7 +1857,7 @@ Friend Class WarrantPresets
         Private Const _C_WARRANTTO_LEN As Integer = 8
 		Private Const _C_STATUS_LEN As Integer = 1
 
-		Private _retainPresets As Boolean = True 'VB-246 Always set to TRUE
+		Private _retainPresets As Boolean = True 'Always set to TRUE
 		Public Property RetainPresets As Boolean
 			Get
 				Return _retainPresets
@@ -2046,7 +2046,7 @@ Friend Class WarrantPresets
         Private Const _C_WARRANTTO_LEN As Integer = 8
 		Private Const _C_STATUS_LEN As Integer = 1
 
-		Private _retainPresets As Boolean = True 'VB-246 Always set to TRUE
+		Private _retainPresets As Boolean = True 'Always set to TRUE
 		Public Property RetainPresets As Boolean
 			Get
 				Return _retainPresets
@@ -2229,7 +2229,7 @@ Friend Class WarrantPresets
         Private Const _C_WARRANTTO_LEN As Integer = 8
 		Private Const _C_STATUS_LEN As Integer = 1
 
-		Private _retainPresets As Boolean = True 'VB-246 Always set to TRUE
+		Private _retainPresets As Boolean = True 'Always set to TRUE
 		Public Property RetainPresets As Boolean
 			Get
 				Return _retainPresets
@@ -2411,7 +2411,7 @@ Friend Class WarrantPresets
         Private Const _C_WARRANTTO_LEN As Integer = 8
 		Private Const _C_STATUS_LEN As Integer = 1
 
-		Private _retainPresets As Boolean = True 'VB-246 Always set to TRUE
+		Private _retainPresets As Boolean = True 'Always set to TRUE
 		Public Property RetainPresets As Boolean
 			Get
 				Return _retainPresets

@@ -4,7 +4,7 @@ Imports TELTANORSystem.TELTANORNetBase
 Imports NORVELOR
 
 ''' <summary>
-''' AP warrants (node WARAPC, issue 4): the search (F7) with the search control's checks, the detail
+''' AP warrants (node WARAPC): the search (F7) with the search control's checks, the detail
 ''' screen's address (F3) and account lines (F5), and the cancel (F1) with its rules (status gating,
 ''' date in the warrant's fiscal year via F20). Seed data: warrants.apy.txt, warrantaddr.apy.txt,
 ''' apyaccounts.txt, fiscal.txt.

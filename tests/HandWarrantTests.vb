@@ -6,7 +6,7 @@ Imports NORVELOR
 Imports WarrantServer
 
 ''' <summary>
-''' AP hand warrants (node WARAPH, issue 6): add (F10), search (F9), delete (F4), and the rules of the
+''' AP hand warrants (node WARAPH): add (F10), search (F9), delete (F4), and the rules of the
 ''' hand-warrant screen frmWARAPH (duplicate number, vendor, amounts and the program option WARAPH
 ''' (F25), use tax from PXENCM (F25) and the vendor's rates (F26)). Seed data: warrants.hand.txt,
 ''' vendors.txt, programoptions.txt; this class adds and deletes only numbers 0079xxxx.

@@ -5,7 +5,7 @@ Imports TELTANORSystem.TELTANORNetBase
 Imports NORVELOR
 
 ''' <summary>
-''' Payroll hand warrants (node WARPYH, issue 7): the WARPYH set-up (F14), the calculation and add
+''' Payroll hand warrants (node WARPYH): the WARPYH set-up (F14), the calculation and add
 ''' (F15/F16), the warrant-number check (F13), the pay account line check (F31) and the header,
 ''' account-line and voluntary-deduction rules of frmWARPYH. Seed data: warrants.payhand.txt,
 ''' initwarr.txt, taxrates.txt, paytypes.txt, voldeds.txt, employees.txt; this class adds only

@@ -2,7 +2,7 @@ Imports System.Windows.Forms
 Imports NORVELOR
 
 ''' <summary>
-''' Void warrants (node WRVOID, issue 8): verify (F12) and void (F11) of a warrant range for the
+''' Void warrants (node WRVOID): verify (F12) and void (F11) of a warrant range for the
 ''' logon fiscal year; voided numbers are found by the AP warrant search of district 00, status V.
 ''' The ranges used here (0095xxxx) are seeded by nobody.
 ''' </summary>
