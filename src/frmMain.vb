@@ -240,19 +240,19 @@ Public Class frmMain
     Private Sub EnableCommands()
         Dim screen As String = CurrScreen
         Dim isSearch As Boolean = screen <> ""
-        Dim isHand As Boolean = (screen = "WARAPH" OrElse screen = "WARPYH") _
+        Dim canChangeHandWarrants As Boolean = (screen = "WARAPH" OrElse screen = "WARPYH") _
                                 AndAlso _selectedNode IsNot Nothing AndAlso _selectedNode.SecurityFlag = "W" _
                                 AndAlso SystemSecurityManager.IsApplicationWritable()
         tsmSearch.Enabled = isSearch
         tsmClear.Enabled = isSearch
-        tsmAdd.Enabled = isHand
-        tsmAddFrom.Enabled = isHand
-        tsmDelete.Enabled = isHand
+        tsmAdd.Enabled = canChangeHandWarrants
+        tsmAddFrom.Enabled = canChangeHandWarrants
+        tsmDelete.Enabled = canChangeHandWarrants
         tsbSearch.Enabled = isSearch
         tsbClear.Enabled = isSearch
-        tsbAdd.Enabled = isHand
-        tsbAddFrom.Enabled = isHand
-        tsbDelete.Enabled = isHand
+        tsbAdd.Enabled = canChangeHandWarrants
+        tsbAddFrom.Enabled = canChangeHandWarrants
+        tsbDelete.Enabled = canChangeHandWarrants
     End Sub
 
     Private Sub PerformSearch()

@@ -1,6 +1,5 @@
 Imports System.IO
 Imports System.Reflection
-Imports System.Text
 Imports System.Windows.Forms
 Imports TELTANORSystem.TELTANORNetBase
 
@@ -17,7 +16,7 @@ Public Class DocumentTests
     ''' <summary>A stored document as the wire carries it (1 char = 1 byte).</summary>
     Private Shared Function Stored(fileName As String) As Char()
         Dim file As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data", "documents", fileName)
-        Return Encoding.GetEncoding(28591).GetString(IO.File.ReadAllBytes(file)).ToCharArray()
+        Return WireFrame.TextEncoding.GetString(IO.File.ReadAllBytes(file)).ToCharArray()
     End Function
 
     <Fact>

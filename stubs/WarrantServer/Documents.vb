@@ -1,6 +1,6 @@
 ' Stand-in for the finance server's warrant document store (PROTOCOL.md F21-F24 GL01/WARR 12/01,
 ' 12/02 and 12/03), answered from data/documents.txt and the files in data/documents/.
-Imports System.Text
+Imports TELTANORSystem.TELTANORNetBase
 
 ''' <summary>
 ''' documents.txt: Type|DiNo|VeNo|Ssn|WarrantNo|DocumentId|DocDate|Description|FileType|UploadDate|File|
@@ -9,9 +9,6 @@ Imports System.Text
 ''' 000, vendor, SSN, warrant, dates) does not narrow the search.
 ''' </summary>
 Public Module Documents
-
-    ''' <summary>1 char = 1 byte, as the wire carries it.</summary>
-    Private ReadOnly _latin1 As Encoding = Encoding.GetEncoding(28591)
 
     ''' <summary>F21: district n3 + SSN n9 + warrant n8 + from n8 + to n8 + rfu a20.</summary>
     <Request("GL01", "WARR", "12", "01")>
@@ -52,7 +49,7 @@ Public Module Documents
             row("DateLastViewed") = Now.ToString("yyyyMMdd")
             row("TimeLastViewed") = Now.ToString("HH:mm")
         End SyncLock
-        Dim contents As String = _latin1.GetString(IO.File.ReadAllBytes(file))
+        Dim contents As String = WireFrame.TextEncoding.GetString(IO.File.ReadAllBytes(file))
         Return {Reply(req, "03", "", fileType.PadRight(4).Substring(0, 4) & contents.Length.ToString("D9") & contents)}
     End Function
 

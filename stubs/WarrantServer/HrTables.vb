@@ -89,8 +89,8 @@ Public Module HrTables
     Public Function EmployeePpEx(req As ServerRequest, conn As Connection) As IEnumerable(Of ServerReply)
         Dim row = FindEmployee(req)
         If row Is Nothing Then Return {Reply(req, "04", "No such employee")}
-        Dim ex As New PERPAY.M_EMP_PP_EX With {.Street = row("Street"), .City = row("City"), .State = row("State"), .ZipCode = row("ZipCode"), .CitCountry = "USA"}
-        Return {Reply(req, "03", "", ex.AsString(conn.ServerDataType))}
+        Dim ppEx As New PERPAY.M_EMP_PP_EX With {.Street = row("Street"), .City = row("City"), .State = row("State"), .ZipCode = row("ZipCode"), .CitCountry = "USA"}
+        Return {Reply(req, "03", "", ppEx.AsString(conn.ServerDataType))}
     End Function
 
     ''' <summary>H10 step 4: emergency data (no immunizations stored).</summary>

@@ -43,7 +43,7 @@ Namespace TELTANORSystem.TELTANORNetBase
         Public Shared Sub ShowLookUp(initialAccount As String)
             AccountReturned = ""
             _window = New LookupWindow(_accounts, "Account lookup - district " & UserDI & " year " & UserYR)
-            _window.ShowAccount(Digits(initialAccount))
+            _window.ShowAccount(WithoutDelimiters(initialAccount))
             _window.Show()
         End Sub
 
@@ -58,7 +58,7 @@ Namespace TELTANORSystem.TELTANORNetBase
         End Sub
 
         ''' <summary>The account class without its format delimiters.</summary>
-        Private Shared Function Digits(account As String) As String
+        Private Shared Function WithoutDelimiters(account As String) As String
             Return New String(If(account, "").Where(Function(c) Char.IsLetterOrDigit(c)).ToArray())
         End Function
 

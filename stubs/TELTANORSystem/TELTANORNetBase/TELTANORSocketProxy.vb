@@ -90,8 +90,7 @@ Namespace TELTANORSystem.TELTANORNetBase
             Catch ex As Exception
                 AddLog(_name & ": no answer (" & ex.Message & ")")
                 If _callBack IsNot Nothing Then
-                    Dim cb As SocketCallBackBase = _callBack
-                    Post(Sub() cb.OnServerTimeout(Me))
+                    Post(Sub() _callBack.OnServerTimeout(Me))
                 End If
                 Return
             End Try
@@ -99,10 +98,9 @@ Namespace TELTANORSystem.TELTANORNetBase
             For i As Integer = 0 To replies.Count - 1
                 Dim frame As String() = replies(i)
                 Dim isLast As Boolean = (i = replies.Count - 1)
-                Dim cb As SocketCallBackBase = _callBack
                 Post(Sub()
                          Dim mh As MessageHeaderNET = ToHeader(frame)
-                         cb.OnReply(Me, mh, frame(6), frame.Skip(7).ToArray(), isLast)
+                         _callBack.OnReply(Me, mh, frame(6), frame.Skip(7).ToArray(), isLast)
                      End Sub)
             Next
         End Sub
