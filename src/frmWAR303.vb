@@ -52,7 +52,7 @@ Public Class frmWAR303
         InitializeComponent()
 
         ' Add any initialization after the InitializeComponent() call.
-        PeformStartupChores()
+        PerformStartupChores()
     End Sub
 
     Sub New(ByVal caller As Object, ByVal reportReq As ReportRequest)
@@ -62,7 +62,7 @@ Public Class frmWAR303
         InitializeComponent()
 
         ' Add any initialization after the InitializeComponent() call.
-        PeformStartupChores()
+        PerformStartupChores()
     End Sub
 #End Region
 
@@ -73,7 +73,7 @@ Public Class frmWAR303
     ''' DisplayStatus is used. The warrant types must be loaded before LoadPresets selects one by
     ''' tag. Dates are cleared first so a zero preset date leaves the field empty.
     ''' </summary>
-    Private Sub PeformStartupChores()
+    Private Sub PerformStartupChores()
         SetupToolbarAndMenus()
         _SSManager = New TELTANORSystem.TELTANORNetBase.TELTANORStatusStripManager(Me)
         ChangeDatePickerStyle(Me, TELTANOREnumerations.TELTANORDatePickerStyle.Boxed)

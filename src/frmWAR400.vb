@@ -13,20 +13,20 @@ Public Class frmWAR400
     Public Sub New(caller As Object, referenceNode As LinkNode, reportReq As ReportRequest)
         MyBase.New(caller, referenceNode, reportReq)
         InitializeComponent()
-        PeformStartupChores()
+        PerformStartupChores()
     End Sub
 
     Public Sub New(ByVal caller As Object, ByVal reportReq As ReportRequest)
         MyBase.New(caller, reportReq)
         InitializeComponent()
-        PeformStartupChores()
+        PerformStartupChores()
     End Sub
 
     ''' <summary>
     ''' The status strip manager must exist before any DisplayStatus call. ClearForm runs before
     ''' LoadPresets, so preset values override the form defaults.
     ''' </summary>
-    Private Sub PeformStartupChores()
+    Private Sub PerformStartupChores()
         SetupToolbarAndMenus()
         _SSManager = New TELTANORStatusStripManager(Me)
         ChangeDatePickerStyle(Me, TELTANORDatePickerStyle.qdsWindows2000)

@@ -183,7 +183,7 @@ Public Class frmWAR410
         'This call is required by the Windows Form Designer.
         InitializeComponent()
         'Add any initialization after the InitializeComponent() call.
-        PeformStartupChores()
+        PerformStartupChores()
     End Sub
 
     Public Sub New(caller As Object, reportReq As ReportRequest)
@@ -191,10 +191,10 @@ Public Class frmWAR410
         'This call is required by the Windows Form Designer.
         InitializeComponent()
         'Add any initialization after the InitializeComponent() call.
-        PeformStartupChores()
+        PerformStartupChores()
     End Sub
 
-    Private Sub PeformStartupChores()
+    Private Sub PerformStartupChores()
         SetupToolbarAndMenus()
         ' Must be created before SetUpStatusStrips, which reaches it through SSManager. Otherwise
         ' that call hits Nothing.

@@ -176,7 +176,7 @@ Public Class frmWAR420
         Me.InitializeComponent()
 
         'Add any initialization after the InitializeComponent() call.
-        PeformStartupChores()
+        PerformStartupChores()
 
     End Sub
 
@@ -187,7 +187,7 @@ Public Class frmWAR420
         Me.InitializeComponent()
 
         'Add any initialization after the InitializeComponent() call.
-        PeformStartupChores()
+        PerformStartupChores()
 
     End Sub
 
@@ -195,7 +195,7 @@ Public Class frmWAR420
     ''' The status strip manager must exist before anything calls DisplayStatus, which dereferences
     ''' SSManager.
     ''' </summary>
-    Private Sub PeformStartupChores()
+    Private Sub PerformStartupChores()
         SetupToolbarAndMenus()
         _SSManager = New TELTANORStatusStripManager(Me)
         ChangeDatePickerStyle(Me, TELTANORDatePickerStyle.MaskedTextBox)
@@ -395,7 +395,7 @@ Public Class frmWAR420
 
         If (isZeroDate(Me.CurrStartDate)) Then
             DisplayStatus("Please enter the 'Starting date'")
-            ' Focus goes to the masked text box because PeformStartupChores switched every date
+            ' Focus goes to the masked text box because PerformStartupChores switched every date
             ' picker to the MaskedTextBox style.
             Me.qdtStartDate.MaskedTB.Focus()
             Return False

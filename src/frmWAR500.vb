@@ -18,7 +18,7 @@ Public Class frmWAR500
         InitializeComponent()
 
         ' Add any initialization after the InitializeComponent() call.
-        PeformStartupChores()
+        PerformStartupChores()
     End Sub
 
     Public Sub New(caller As Object, reportReq As ReportRequest)
@@ -27,7 +27,7 @@ Public Class frmWAR500
         InitializeComponent()
 
         ' Add any initialization after the InitializeComponent() call.
-        PeformStartupChores()
+        PerformStartupChores()
     End Sub
 
     Const CMD As String = "11"
@@ -56,7 +56,7 @@ Public Class frmWAR500
     '' hooks up commonly used stuff.
     ''
     '' -------------------------------------------------------------------------
-    Private Sub PeformStartupChores()
+    Private Sub PerformStartupChores()
         Me.SetupToolbarAndMenus()
         Me._SSManager = New TELTANORStatusStripManager(Me)
         ' Overrides the popup style set in the designer for every date picker on this form.

@@ -87,13 +87,13 @@ Public Class frmWAR510
     Public Sub New(ByVal caller As Object, ByVal referenceNode As LinkNode, ByVal reportReq As ReportRequest)
         MyBase.New(caller, referenceNode, reportReq)
         InitializeComponent()
-        Me.PeformStartupChores()
+        Me.PerformStartupChores()
     End Sub
 
     Public Sub New(ByVal caller As Object, ByVal reportReq As ReportRequest)
         MyBase.New(caller, reportReq)
         InitializeComponent()
-        Me.PeformStartupChores()
+        Me.PerformStartupChores()
     End Sub
 #End Region
 
@@ -102,7 +102,7 @@ Public Class frmWAR510
     ''' The status strip manager has to exist before anything calls DisplayStatus, which goes
     ''' through SSManager.
     ''' </summary>
-    Private Sub PeformStartupChores()
+    Private Sub PerformStartupChores()
         Me.SetupToolbarAndMenus()
         Me._SSManager = New TELTANORStatusStripManager(Me)
         ChangeDatePickerStyle(Me, TELTANORDatePickerStyle.TELTANORCalendarButtonAtLeft)

@@ -27,20 +27,20 @@ Partial Public Class frmWAR910
         InitializeComponent()
         ' Both constructors run the same startup after InitializeComponent, because the startup
         ' reads controls that it creates.
-        PeformStartupChores()
+        PerformStartupChores()
     End Sub
 
     Public Sub New(ByVal caller As Object, ByVal reportReq As ReportRequest)
         MyBase.New(caller, reportReq)
         InitializeComponent()
-        PeformStartupChores()
+        PerformStartupChores()
     End Sub
 
     ''' <summary>
     ''' Shared setup for both constructors. The status strip manager must exist before its strips
     ''' are configured, and the date boxes are bound last.
     ''' </summary>
-    Private Sub PeformStartupChores()
+    Private Sub PerformStartupChores()
 
         SetupToolbarAndMenus()
         _SSManager = New TELTANORSystem.TELTANORNetBase.TELTANORStatusStripManager(Me)

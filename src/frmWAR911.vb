@@ -39,7 +39,7 @@ Partial Public Class frmWAR911
         InitializeComponent()
 
         'Add any initialization after the InitializeComponent() call.
-        PeformStartupChores()
+        PerformStartupChores()
     End Sub
 
     Public Sub New(ByVal caller As Object, ByVal reportReq As ReportRequest)
@@ -49,10 +49,10 @@ Partial Public Class frmWAR911
         InitializeComponent()
 
         'Add any initialization after the InitializeComponent() call.
-        PeformStartupChores()
+        PerformStartupChores()
     End Sub
 
-    Private Sub PeformStartupChores()
+    Private Sub PerformStartupChores()
         SetupToolbarAndMenus()
 
         ' DisplayStatus goes through SSManager, so no status message can be shown before this

@@ -14,15 +14,15 @@ Partial Public Class frmWAR920
     Public Sub New(ByVal caller As Object, ByVal referenceNode As LinkNode, ByVal reportReq As ReportRequest)
         MyBase.New(caller, referenceNode, reportReq)
         InitializeComponent()
-        PeformStartupChores()
+        PerformStartupChores()
     End Sub
     Public Sub New(ByVal caller As Object, ByVal reportReq As ReportRequest)
         MyBase.New(caller, reportReq)
         InitializeComponent()
-        PeformStartupChores()
+        PerformStartupChores()
     End Sub
 
-    Private Sub PeformStartupChores()
+    Private Sub PerformStartupChores()
         SetupToolbarAndMenus()
 
         _SSManager = New TELTANORSystem.TELTANORNetBase.TELTANORStatusStripManager(Me)

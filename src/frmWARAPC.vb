@@ -33,7 +33,7 @@ Public Class frmWARAPC
         Me.MyLinkNode = _mainForm.SelectedNode
         ' MyLinkNode is taken from the main form's selected node when the form is created, so a
         ' node must be selected then; the Paint handler and SetApplicableMode read it.
-        PeformStartupChores()
+        PerformStartupChores()
 
     End Sub
     Public Sub New(ByVal caller As Object, ByVal dist As String, ByVal fy As String, ByVal warrantRec As WarrantManager.WarrantRecord)
@@ -88,7 +88,7 @@ Public Class frmWARAPC
 
     End Sub
 
-    Private Sub PeformStartupChores()
+    Private Sub PerformStartupChores()
 
         SetupToolbarAndMenus()
 

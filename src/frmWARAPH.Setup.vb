@@ -63,7 +63,7 @@ Partial Public Class frmWARAPH
 
         ' Add any initialization after the InitializeComponent() call.
         MyLinkNode = EntryPoint._mainForm.SelectedNode
-        PeformStartupChores()
+        PerformStartupChores()
     End Sub
     Public Sub New(ByVal caller As Object, ByVal dist As String, ByVal fy As String, ByVal warrantRec As WarrantManager.WarrantRecord)
         ' The parameterless constructor runs the startup chores, including SetApplicableMode,
@@ -95,7 +95,7 @@ Partial Public Class frmWARAPH
             End If
         End If
     End Sub
-    Private Sub PeformStartupChores()
+    Private Sub PerformStartupChores()
         SetupToolbarAndMenus()
 
         _SSManager = New TELTANORStatusStripManager(Me)

@@ -27,11 +27,11 @@ Public Class frmWARPYC
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
 
-        ' This is captured at construction, so it must be set before PeformStartupChores. The
+        ' This is captured at construction, so it must be set before PerformStartupChores. The
         ' startup code reads MyLinkNode.SecurityFlag, and the Paint handler uses the node's Name
         ' for the caption.
         Me.MyLinkNode = _mainForm.SelectedNode
-        PeformStartupChores()
+        PerformStartupChores()
 
     End Sub
 
@@ -88,7 +88,7 @@ Public Class frmWARPYC
 
     End Sub
 
-    Private Sub PeformStartupChores()
+    Private Sub PerformStartupChores()
         Call SetupToolbarAndMenus()
 
         ' The status strip manager must exist before any Mode assignment. SetFormMode reads

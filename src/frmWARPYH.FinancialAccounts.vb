@@ -25,7 +25,7 @@ Partial Public Class frmWARPYH
     ''' the Value, Description and optional Tag columns exist, and with addColumns False it binds
     ''' the table to the combo.
     ''' </summary>
-    Private Sub dtstuff(ByRef dt As System.Data.DataTable, ByVal addColumns As Boolean, ByVal addBlank As Boolean,
+    Private Sub SetUpComboTable(ByRef dt As System.Data.DataTable, ByVal addColumns As Boolean, ByVal addBlank As Boolean,
                         ByVal blanklen As Integer, ByVal doSort As Boolean, ByRef qcb As TELTANORComboBox,
                         Optional ByVal addTag As Boolean = False,
                         Optional ByVal widenControl As Boolean = False)

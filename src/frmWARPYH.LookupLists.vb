@@ -28,7 +28,7 @@ Partial Public Class frmWARPYH
         If Not _FormIsClosing Then
             Try
                 _PayTypeTable.Clear()
-                dtstuff(_PayTypeTable, True, False, 7, False, qcbPayType)
+                SetUpComboTable(_PayTypeTable, True, False, 7, False, qcbPayType)
                 With qcbPayType
                     ' A nonzero Length counts as True. If the array is empty, or its first code is
                     ' blank, no rows are added.
@@ -60,7 +60,7 @@ Partial Public Class frmWARPYH
 
 
                     'Make table read only.
-                    dtstuff(_PayTypeTable, False, _PayTypeTable.Rows.Count = 0, 7, True, qcbPayType)
+                    SetUpComboTable(_PayTypeTable, False, _PayTypeTable.Rows.Count = 0, 7, True, qcbPayType)
 
                 End With
             Catch ex As Exception
@@ -73,7 +73,7 @@ Partial Public Class frmWARPYH
         Dim dt As New DataTable("TaxCalcTypesTable")
         Dim dr As DataRow
         'Set selected value and make table read only.
-        dtstuff(dt, True, False, 7, False, qcbTaxCalcType)
+        SetUpComboTable(dt, True, False, 7, False, qcbTaxCalcType)
 
         dr = dt.NewRow
         dr.Item("Value") = "R"
@@ -101,8 +101,8 @@ Partial Public Class frmWARPYH
         dt.Rows.Add(dr)
 
 
-        ' The default value is set only after this second dtstuff call, once all the rows exist.
-        dtstuff(dt, False, False, 7, False, qcbTaxCalcType)
+        ' The default value is set only after this second SetUpComboTable call, once all the rows exist.
+        SetUpComboTable(dt, False, False, 7, False, qcbTaxCalcType)
         qcbTaxCalcType.SelectedValue = "R"
         ' ClearSelectedTab restores this combo to its Tag, so Tag must stay equal to the default
         ' value set above.
@@ -113,7 +113,7 @@ Partial Public Class frmWARPYH
         Dim dt As New DataTable("TaxAnnFactorTable")
         Dim dr As DataRow
         'Set selected value and make table read only.
-        dtstuff(dt, True, False, 7, False, qcbTaxAnnFactor)
+        SetUpComboTable(dt, True, False, 7, False, qcbTaxAnnFactor)
 
         dr = dt.NewRow
         ' Factors are two-digit strings from "00" to "26", so the leading zero is part of the
@@ -252,7 +252,7 @@ Partial Public Class frmWARPYH
         dr.Item("Description") = dr.Item("Value")
         dt.Rows.Add(dr)
 
-        dtstuff(dt, False, False, 7, False, qcbTaxAnnFactor)
+        SetUpComboTable(dt, False, False, 7, False, qcbTaxAnnFactor)
         qcbTaxAnnFactor.SelectedValue = "00"
         ' ClearSelectedTab restores this Tag, so "00" is also what a cleared form shows.
         qcbTaxAnnFactor.Tag = "00"
@@ -262,7 +262,7 @@ Partial Public Class frmWARPYH
         Dim dt As New DataTable("RateTypesTable")
         Dim dr As DataRow
         'Set selected value and make table read only.
-        dtstuff(dt, True, False, 7, False, qcbRT)
+        SetUpComboTable(dt, True, False, 7, False, qcbRT)
 
         dr = dt.NewRow
         dr.Item("Value") = "H"
@@ -279,7 +279,7 @@ Partial Public Class frmWARPYH
         dr.Item("Description") = "L - Lump Sum"
         dt.Rows.Add(dr)
 
-        dtstuff(dt, False, False, 7, False, qcbRT)
+        SetUpComboTable(dt, False, False, 7, False, qcbRT)
         ' Lump sum is the default, with Units set to 1.00 to match it. Clearing restores the rate
         ' type from Tag.
         qcbRT.SelectedValue = "L"
@@ -305,7 +305,7 @@ Partial Public Class frmWARPYH
         Dim dt As New DataTable("SubjectivityCodesTable")
         Dim dr As DataRow
         'Set selected value and make table read only.
-        dtstuff(dt, True, False, 7, False, qcbSubjVD)
+        SetUpComboTable(dt, True, False, 7, False, qcbSubjVD)
 
         dr = dt.NewRow
         dr.Item("Value") = "0"
@@ -327,7 +327,7 @@ Partial Public Class frmWARPYH
         dr.Item("Description") = "3"
         dt.Rows.Add(dr)
 
-        dtstuff(dt, False, False, 7, False, qcbSubjVD)
+        SetUpComboTable(dt, False, False, 7, False, qcbSubjVD)
         qcbSubjVD.SelectedValue = "0"
         ' "0", not a Section 125 deduction, is the default that clearing returns to.
         qcbSubjVD.Tag = "0"
@@ -337,7 +337,7 @@ Partial Public Class frmWARPYH
         Dim dt As New DataTable("SUITable")
         Dim dr As DataRow
         'Set selected value and make table read only.
-        dtstuff(dt, True, False, 7, False, qcbSUI)
+        SetUpComboTable(dt, True, False, 7, False, qcbSUI)
 
         dr = dt.NewRow
         dr.Item("Value") = "0"
@@ -359,7 +359,7 @@ Partial Public Class frmWARPYH
         dr.Item("Description") = "3 - CETA/job sharings progs"
         dt.Rows.Add(dr)
 
-        dtstuff(dt, False, False, 7, False, qcbSUI)
+        SetUpComboTable(dt, False, False, 7, False, qcbSUI)
         qcbSUI.SelectedValue = "1"
         ' "1", regular funding, is the default, and clearing restores it through Tag.
         qcbSUI.Tag = "1"
@@ -377,7 +377,7 @@ Partial Public Class frmWARPYH
                 'Grab server call results and put into local array
                 _Locations = GlobalServerCalls.GetLocationRecords(EntryPoint._HRSocketProxy, CurrDist, "")
                 'Fill table with code descriptions as text and value  
-                dtstuff(_LocationTable, True, True, 7, False, cboPayLocation)
+                SetUpComboTable(_LocationTable, True, True, 7, False, cboPayLocation)
 
                 If Not IsNothing(_Locations) AndAlso _Locations(0).DiNo IsNot Nothing Then
                     'Local variable for tracking district changes.
@@ -397,7 +397,7 @@ Partial Public Class frmWARPYH
 
                 End If
                 'Set selected value and make table read only.
-                dtstuff(_LocationTable, False, _LocationTable.Rows.Count = 0, 7, True, cboPayLocation, False, True)
+                SetUpComboTable(_LocationTable, False, _LocationTable.Rows.Count = 0, 7, True, cboPayLocation, False, True)
 
             End With
         End If
@@ -533,7 +533,7 @@ Partial Public Class frmWARPYH
                 'include leading zeros and are generally not four digits long
                 _VolDedTable.Clear()
 
-                dtstuff(_VolDedTable, True, False, 7, False, qcbVolDed, True)
+                SetUpComboTable(_VolDedTable, True, False, 7, False, qcbVolDed, True)
                 With qcbVolDed
                     ' A nonzero Length counts as True. An empty array, a missing first element, or
                     ' a blank first code leaves the table empty.
@@ -569,7 +569,7 @@ Partial Public Class frmWARPYH
                 End With
 
                 'Set selected value and make table read only.
-                dtstuff(_VolDedTable, False, _VolDedTable.Rows.Count = 0, 7, True, qcbVolDed)
+                SetUpComboTable(_VolDedTable, False, _VolDedTable.Rows.Count = 0, 7, True, qcbVolDed)
 
             Catch ex As Exception
                 'Do nothing

@@ -552,7 +552,7 @@ Partial Public Class frmWARPYH
         End If
 
         _StatDedTable.Clear()
-        dtstuff(_StatDedTable, True, False, 7, False, qcbStDed, False, False)
+        SetUpComboTable(_StatDedTable, True, False, 7, False, qcbStDed, False, False)
 
         Dim StatDedProfileRecord As DataRow
         If Not _CurrStatDedProfiles Is Nothing AndAlso _CurrStatDedProfiles.Length > 0 Then
@@ -573,8 +573,8 @@ Partial Public Class frmWARPYH
             Next spf
         End If
 
-        ' The second dtstuff call passes whether the table ended up empty.
-        dtstuff(_StatDedTable, False, _StatDedTable.Rows.Count = 0, 7, True, qcbStDed, False, False)
+        ' The second SetUpComboTable call passes whether the table ended up empty.
+        SetUpComboTable(_StatDedTable, False, _StatDedTable.Rows.Count = 0, 7, True, qcbStDed, False, False)
 
     End Sub
 
@@ -587,7 +587,7 @@ Partial Public Class frmWARPYH
             _PaySchedCodesTable.Clear()
             _CurrPayScheduleCodes = GlobalServerCalls.GetPayScheduleCodes(_HRSocketProxy, fy)
 
-            dtstuff(_PaySchedCodesTable, True, True, 7, False, qcbPSch, False, False)
+            SetUpComboTable(_PaySchedCodesTable, True, True, 7, False, qcbPSch, False, False)
 
             Dim PaySchedCodeRow As DataRow
 
@@ -602,7 +602,7 @@ Partial Public Class frmWARPYH
             Next
 
             ' Both this and PopulatePaySchedules bind to qcbPSch.
-            dtstuff(_PaySchedCodesTable, False, False, 7, True, qcbPSch, False, False)  'PSch
+            SetUpComboTable(_PaySchedCodesTable, False, False, 7, True, qcbPSch, False, False)  'PSch
 
         End If
     End Sub
@@ -615,7 +615,7 @@ Partial Public Class frmWARPYH
             _PaySchedDist = district : _PaySchedYear = year
         End If
         _PaySchedTable.Clear()
-        dtstuff(_PaySchedTable, True, True, 7, False, qcbPSch, False, False)
+        SetUpComboTable(_PaySchedTable, True, True, 7, False, qcbPSch, False, False)
 
         Dim PaySchedYes As DataRow
         If Not _CurrPaySchedules Is Nothing AndAlso _CurrPaySchedules.Length > 0 Then
@@ -638,7 +638,7 @@ Partial Public Class frmWARPYH
                 End If
             Next
         End If
-        dtstuff(_PaySchedTable, False, False, 7, True, qcbPSch, False, False)  'PSch
+        SetUpComboTable(_PaySchedTable, False, False, 7, True, qcbPSch, False, False)  'PSch
 
     End Sub
 

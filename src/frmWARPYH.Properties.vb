@@ -93,7 +93,7 @@ Partial Public Class frmWARPYH
 
     Private WithEvents _MTransCtl As New MTransCtl
 
-    Public Function Neww(ByVal caller As Object, ByVal dist As String, ByVal fy As String, ByVal warrantRec As WarrantManager.WarrantRecord) As Boolean
+    Public Function Initialize(ByVal caller As Object, ByVal dist As String, ByVal fy As String, ByVal warrantRec As WarrantManager.WarrantRecord) As Boolean
         Try
 
             ' Sets the backing field directly, so the CurrDist setter's loading does not run
@@ -115,7 +115,7 @@ Partial Public Class frmWARPYH
                 End If
             End If
             Try
-                PeformStartupChores()
+                PerformStartupChores()
             Catch ex As Exception
 
             End Try

@@ -39,10 +39,10 @@ Partial Public Class frmWARPYH
     End Sub
 
     '*****************************************************************************
-    '*  Procedure:   PeformStartupChores
+    '*  Procedure:   PerformStartupChores
     '*  Description: set up various UI and control properties to get ready to display data
     '*****************************************************************************
-    Private Sub PeformStartupChores()
+    Private Sub PerformStartupChores()
         'setup the toolbar and main form menus
         SetupToolbarAndMenus()
         'assign items to the employee ui object and set values to default (blank)

@@ -168,7 +168,7 @@ Public Class ucPAYHandWarrantSearch
             Exit Sub
         End If
 
-        If Not frmWARPYH.Neww(Nothing, CurrWarrant.Value.DiNo, CurrWarrant.Value.YrNo, CurrWarrant) Then Exit Sub
+        If Not frmWARPYH.Initialize(Nothing, CurrWarrant.Value.DiNo, CurrWarrant.Value.YrNo, CurrWarrant) Then Exit Sub
         If addmode Then
             frmWARPYH.DisplayData(CurrWarrant, DATA_FORM_MODE.IS_NEW)
         Else
@@ -446,14 +446,14 @@ Public Class ucPAYHandWarrantSearch
         End If
         ' The new warrant uses CurrDist only when the user may change district and CurrDist is
         ' numeric. The year is always the user's year.
-        If frmWARPYH.Neww(Nothing, diNo, fy, Nothing) Then
+        If frmWARPYH.Initialize(Nothing, diNo, fy, Nothing) Then
             frmWARPYH.DisplayData()
             Try
                 frmWARPYH.ShowDialog()
                 frmWARPYH.Dispose()
             Catch ex As InvalidOperationException
                 frmWARPYH = Nothing
-                If frmWARPYH.Neww(Nothing, diNo, fy, Nothing) Then
+                If frmWARPYH.Initialize(Nothing, diNo, fy, Nothing) Then
                     frmWARPYH.DisplayData()
                     frmWARPYH.ShowDialog()
                     frmWARPYH.Dispose()

@@ -100,7 +100,7 @@ Public Class PayHandWarrantTests
         End If
         UserSecurityManager.Fill(QSSXDSProxy.GetUserSecuritySettings())
         Dim form As New frmWARPYH()
-        Assert.True(form.Neww(Nothing, dist, "26", Nothing))
+        Assert.True(form.Initialize(Nothing, dist, "26", Nothing))
         ' The form registers its own master-file callback; give the program's back.
         TELTANORGlobal.RegisterXDSCallBack(EntryPoint._XDSCB)
         form.DisplayData()
@@ -139,7 +139,7 @@ Public Class PayHandWarrantTests
             Assert.Equal("OKAFOR, GRACE A", form.qlEmpName.Text)
         End Using
 
-        ' A district/year without WARPYH set-up is refused with the reason Neww shows.
+        ' A district/year without WARPYH set-up is refused with the reason Initialize shows.
         Dim refused = WarrantManager.InitializeWarrants(EntryPoint._MySocketProxy, "12", "25")
         Assert.False(refused.Valid)
         Assert.Equal("Payroll hand warrants are not set up for district 12 fiscal year 25", refused.ErrMsg)
