@@ -511,7 +511,6 @@ Partial Public Class frmWARPYH
                 Catch ex As Exception
                     'Empty the dropdown so no deductions from another district remain selectable
                     VolDeds = New GlobalServerCalls.VolDed() {}
-                    DisplayStatus("Unable to load deductions for district " & CurrDist)
                 End Try
 
                 Exit Sub
