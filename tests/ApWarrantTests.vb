@@ -129,12 +129,7 @@ Public Class ApWarrantTests
     ''' security loaded first (EntryPoint.main and frmMain_Load do this in the program).
     ''' </summary>
     Friend Shared Function NewSearchControl() As ucWarrantSearch
-        If modGlobal._PERPAYDistrictsDictionary.Count = 0 Then
-            QSSXDSProxy.ADDMF("PERPAY.DISTRICT", " ")
-            QSSXDSProxy.GetRequestedMF()
-            Assert.True(TestServer.PumpUntil(Function() modGlobal._PERPAYDistrictsDictionary.Count > 0))
-        End If
-        UserSecurityManager.Fill(QSSXDSProxy.GetUserSecuritySettings())
+        TestServer.LoadSecurityAndDistricts()
         Dim search As New ucWarrantSearch()
         Dim host As New Form()
         host.Controls.Add(search)

@@ -69,15 +69,6 @@ Public Class DocumentTests
         Assert.Equal("Error:  Document not found.", NORVELOR.GlobalServerCalls._GetWarrantAPYPDFResultErrorMsg)
     End Sub
 
-    ''' <summary>Security strings and PERPAY districts, which the forms' constructors read.</summary>
-    Private Shared Sub LoadSecurityAndDistricts()
-        NORVELOR.UserSecurityManager.Fill(QSSXDSProxy.GetUserSecuritySettings())
-        If NORVELOR.modGlobal._PERPAYDistrictsDictionary.Count > 0 Then Return
-        QSSXDSProxy.ADDMF("PERPAY.DISTRICT", " ")
-        QSSXDSProxy.GetRequestedMF()
-        Assert.True(TestServer.PumpUntil(Function() NORVELOR.modGlobal._PERPAYDistrictsDictionary.Count > 0), "DoneGettingMF never came")
-    End Sub
-
     ''' <summary>The form as the main window opens it from its node, shown (its Load clears the inputs).</summary>
     Private Shared Function Open(Of T As Form)(code As String) As T
         Dim node As New NORVELOR.LinkNode(code, code, code, code, NORVELOR.LinkNode.LinkNodeType.TaskNode)
@@ -95,7 +86,7 @@ Public Class DocumentTests
 
     <Fact>
     Public Sub ApyFormChecksVendorWarrantDistrictAndDates()
-        LoadSecurityAndDistricts()
+        TestServer.LoadSecurityAndDistricts()
         Using f As NORVELOR.frmViewWarrantAPYPdf = Open(Of NORVELOR.frmViewWarrantAPYPdf)("WARAPV")
             ' WRVIEW "1": the first flag lets the AP screen change the district.
             Assert.True(f.cboDistricts.Enabled)
@@ -122,7 +113,7 @@ Public Class DocumentTests
 
     <Fact>
     Public Sub PayFormChecksSsnWarrantAndDistrict()
-        LoadSecurityAndDistricts()
+        TestServer.LoadSecurityAndDistricts()
         Using f As NORVELOR.frmViewWarrantPAYPdf = Open(Of NORVELOR.frmViewWarrantPAYPdf)("WARPYV")
             ' WRVIEW "1" has no second flag: the payroll screen keeps the logon district.
             Assert.False(f.cboDistricts.Enabled)

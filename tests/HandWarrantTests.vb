@@ -73,7 +73,7 @@ Public Class HandWarrantTests
             Assert.True(WarrantManager.AddHANDWarrant(EntryPoint._MySocketProxy, header, {Line("0100000111010004300001", "90.00", "BUS")},
                                                       New WarrantManager.AddHANDWarrantAddressRecord With {.VendorAddressNo = "00"}))
         Next
-        ApWarrantTests.NewSearchControl()
+        TestServer.LoadSecurityAndDistricts()
         Dim panel As New ucHandWarrantSearch()
         Dim host As New Form()
         host.Controls.Add(panel)
@@ -102,12 +102,7 @@ Public Class HandWarrantTests
         Dim node As New LinkNode("WARAPH", "WARAPH - AP Hand Warrants", "AP Hand Warrants", "WARAPH", LinkNode.LinkNodeType.TaskNode) With {.Writable = True}
         GetType(frmMain).GetField("_selectedNode", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(EntryPoint._mainForm, node)
         ' District master file and user security, as EntryPoint.main loads them.
-        If modGlobal._PERPAYDistrictsDictionary.Count = 0 Then
-            QSSXDSProxy.ADDMF("PERPAY.DISTRICT", " ")
-            QSSXDSProxy.GetRequestedMF()
-            Assert.True(TestServer.PumpUntil(Function() modGlobal._PERPAYDistrictsDictionary.Count > 0))
-        End If
-        UserSecurityManager.Fill(QSSXDSProxy.GetUserSecuritySettings())
+        TestServer.LoadSecurityAndDistricts()
         Dim form As New frmWARAPH(Nothing, "05", "2026", Nothing)
         form.DisplayData()
         form.txtWarrantNo.Text = "00790002"

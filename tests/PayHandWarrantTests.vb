@@ -93,12 +93,7 @@ Public Class PayHandWarrantTests
     Private Shared Function NewAddForm(Optional dist As String = "05") As frmWARPYH
         Dim node As New LinkNode("WARPYH", "WARPYH - Payroll Hand Warrants", "Payroll Hand Warrants", "WARPYH", LinkNode.LinkNodeType.TaskNode) With {.Writable = True}
         GetType(frmMain).GetField("_selectedNode", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(EntryPoint._mainForm, node)
-        If modGlobal._PERPAYDistrictsDictionary.Count = 0 Then
-            QSSXDSProxy.ADDMF("PERPAY.DISTRICT", " ")
-            QSSXDSProxy.GetRequestedMF()
-            Assert.True(TestServer.PumpUntil(Function() modGlobal._PERPAYDistrictsDictionary.Count > 0))
-        End If
-        UserSecurityManager.Fill(QSSXDSProxy.GetUserSecuritySettings())
+        TestServer.LoadSecurityAndDistricts()
         Dim form As New frmWARPYH()
         Assert.True(form.Initialize(Nothing, dist, "26", Nothing))
         ' The form registers its own master-file callback; give the program's back.

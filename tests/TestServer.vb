@@ -54,6 +54,18 @@ Public NotInheritable Class TestServer
         End SyncLock
     End Function
 
+    ''' <summary>
+    ''' Security strings and PERPAY districts, which the forms' constructors read (EntryPoint.main and
+    ''' frmMain_Load load them in the program).
+    ''' </summary>
+    Public Shared Sub LoadSecurityAndDistricts()
+        NORVELOR.UserSecurityManager.Fill(QSSXDSProxy.GetUserSecuritySettings())
+        If NORVELOR.modGlobal._PERPAYDistrictsDictionary.Count > 0 Then Return
+        QSSXDSProxy.ADDMF("PERPAY.DISTRICT", " ")
+        QSSXDSProxy.GetRequestedMF()
+        Assert.True(PumpUntil(Function() NORVELOR.modGlobal._PERPAYDistrictsDictionary.Count > 0), "DoneGettingMF never came")
+    End Sub
+
     ''' <summary>Pumps messages (so posted replies arrive) until done() is True or the time is up; returns done().</summary>
     Public Shared Function PumpUntil(done As Func(Of Boolean), Optional seconds As Integer = 20) As Boolean
         Dim deadline As Date = Now.AddSeconds(seconds)
