@@ -2938,7 +2938,7 @@ Public NotInheritable Class GlobalServerCalls
 
         ''' <summary>
         ''' The buffer is 2 + 2 + 2 + 50 + 1 = 57 characters, matching SIZE. The last character is
-        ''' "A" for record type "EP" and a space for every other type.
+        ''' the check flag.
         ''' </summary>
         Public Overrides Function ToString() As String
             Dim sbr As New Text.StringBuilder(SIZE)
@@ -2947,11 +2947,7 @@ Public NotInheritable Class GlobalServerCalls
                 .Append(CoreRoutines.GetFixedLengthString(Year, 2, "0"c, False))
                 .Append(CoreRoutines.GetFixedLengthString(APRecordType, 2, " "c, True))
                 .Append(CoreRoutines.GetFixedLengthString(UnformattedAcctClassNumber, 50, " "c, True))
-                If APRecordType = "EP" Then
-                    .Append("A")
-                Else
-                    .Append(" ")
-                End If
+                .Append(CheckFlag)
             End With
             Return sbr.ToString
         End Function
