@@ -15,16 +15,16 @@ Partial Public Class frmWARAPH
 
     'Update the account class in the grid after copy from GL lookup...
     ''' <summary>
-    ''' Runs on a worker thread and polls the ledger lookup every 100 ms. The loop only ends once a
-    ''' non-blank account comes back.
+    ''' Runs on a worker thread and polls the ledger lookup every 100 ms. The loop ends once a
+    ''' non-blank account comes back, or when the form is closed.
     ''' </summary>
     Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         Dim clipText As String = ""
-        While clipText.Trim.Length() <= 0
+        While clipText.Trim.Length() <= 0 AndAlso Visible
             clipText = GLLookupWrapper.AccountReturned
             System.Threading.Thread.Sleep(100)
         End While
-        UpdateAccountClass(clipText)
+        If clipText.Trim.Length() > 0 Then UpdateAccountClass(clipText)
     End Sub
     Private Sub UpdateAccountClass(ByVal clipText As String)
         ' DoWork runs off the UI thread, so the grid update is marshalled to the form's thread
