@@ -1096,7 +1096,7 @@ Public Class frmEmpSearch
     End Sub
     Private Sub PreCheckTermFlag()
         Dim GETEMXbytes As String = EntryPoint._SecuritySettings.Item("GETEMX")
-        chkTerminated.Checked = (Mid(GETEMXbytes, 1, 1) = "I")
+        chkTerminated.Checked = (Mid(GETEMXbytes, 1, 1) = "I") AndAlso Not ActiveOnly
     End Sub
 
     ''' <summary>
