@@ -166,6 +166,31 @@ Public Class HandWarrantTests
             grid.CurrentCell = grid.Rows(0).Cells("colPayment")
             Assert.Equal(form.qacAccount.FormatAcct("0100000111010004200001"), grid.GetCellValue("colAcctNumber", 0))
         End Using
+        ' The check request ends with the check flag its caller chose ("B", the CO record).
+        Assert.EndsWith("B", New GlobalServerCalls.AdditionalAcctClassValidationRequestBuffer("05", "26", "HW", "0100000111010004200001",
+            GlobalServerCalls.AdditionalAcctClassValidationRequestBuffer.CheckFlagEnum.CheckCoRecord).ToString())
+    End Sub
+
+    <Fact>
+    Public Sub LookupLeftWithoutAnAccountIsNoLongerAwaitedOnceTheFormCloses()
+        Using form As frmWARAPH = NewAddForm()
+            form.Show()
+            Dim grid = form.grdDetails
+            Dim lookUp = Sub()
+                             grid.CurrentCell = grid.Rows(0).Cells("colAcctLookup")
+                             GetType(frmWARAPH).GetMethod("grdDetails_CellContentClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form, {grid, New DataGridViewCellEventArgs(grid.CurrentCell.ColumnIndex, 0)})
+                         End Sub
+            lookUp()
+            Assert.True(form.BackgroundWorker1.IsBusy)
+            GLLookupWrapper.CloseLookup()
+            form.Hide()
+            Assert.True(TestServer.PumpUntil(Function() Not form.BackgroundWorker1.IsBusy, 5))
+            ' Shown again, the next lookup is awaited again.
+            form.Show()
+            lookUp()
+            Assert.True(form.BackgroundWorker1.IsBusy)
+            GLLookupWrapper.CloseLookup()
+        End Using
     End Sub
 
     <Fact>

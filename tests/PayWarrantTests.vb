@@ -89,6 +89,14 @@ Public Class PayWarrantTests
         Dim okafor = Employee.Search(EntryPoint._HRSocketProxy, spec).Single()
         Assert.Equal("OKAFOR", Trim(okafor.LName))
         Assert.Equal("ADEYEMI", Trim(okafor.HLName))
+
+        ' Active only, set before the form loads, keeps out the terminated staff that GETEMX would include.
+        TestServer.LoadSecurityAndDistricts()
+        Using form As New frmEmpSearch()
+            form.ActiveOnly = True
+            form.Show()
+            Assert.False(form.chkTerminated.Checked)
+        End Using
     End Sub
 
     <Fact>
