@@ -841,14 +841,14 @@ Partial Public Class frmWARPYH
                         End With
                     Next
                 End If
-
-                If Not _initwarr.Valid Then
-                    MessageBox.Show(_initwarr.ErrMsg, "Cannot run WARPYH", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, "OK", "Yes", "No", "Cancel", "Abort", "Retry", "Ignore", 0, Nothing, ContentAlignment.TopLeft)
-                    Me.Close()
-                End If
             Catch ex As Exception
 
             End Try
+        End If
+
+        If Not _initwarr.Valid Then
+            MessageBox.Show(_initwarr.ErrMsg, "Cannot run WARPYH", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, "OK", "Yes", "No", "Cancel", "Abort", "Retry", "Ignore", 0, Nothing, ContentAlignment.TopLeft)
+            Me.Close()
         End If
 
         ' Keeps references to the pickers' masked text boxes for use elsewhere in the form.
