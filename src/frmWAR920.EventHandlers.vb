@@ -811,7 +811,7 @@ Partial Public Class frmWAR920
             builder.Append(GetFixedLengthString(_SSN11.Trim, 9, " "c, True))
             builder.Append(GetFixedLengthString(_SSN12.Trim, 9, " "c, True))
 
-            builder.Append(GetFixedLengthString(_HistoryFilename.Trim, 17, " "c, True))
+            builder.Append(GetFixedLengthString(_HistoryFilename.Trim, If(EntryPoint._MySocketProxy.ServerDataType = "QDBI", 31, 17), " "c, True))
             builder.Append(getMMDDYYDateFromDate(_RedeemedPostingDate))
             builder.Append(_rfu)
 
