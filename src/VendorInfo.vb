@@ -98,6 +98,9 @@ Public Class VendorInfo
             Loop
         Catch ex As Exception
             System.Console.WriteLine("VendorInfo.Search error: " & ex.Message)
+            RemoveHandler EntryPoint._SCB.NotifyReceiveComplete, AddressOf ProcessVendorSearch
+            RemoveHandler EntryPoint._SCB.NotifyServerTimeout, AddressOf HandleTimeout
+            EntryPoint._mainForm.DisplayStatus("VendorInfo.Search error: " & ex.Message)
         Finally
             _IsSearching = False
             _IsProcessing = False
@@ -321,6 +324,7 @@ End Sub
                 ' With no reply, ReDim(1) still gives two slots. Slot 0 gets the remit address and
                 ' slot 1 stays at its default.
                 ReDim _AddlAddressData(1)
+                _RecordCount = 0
             Else
                 strRecord = EntryPoint.SplitRecords(strRecordInfo, intlen)
                 _RecordCount = UBound(strRecord) + 1
@@ -329,7 +333,6 @@ End Sub
                 ' in at loopIndex + 1. For 3 records, ReDim(3) gives slots 0 to 3.
                 ReDim _AddlAddressData(UBound(strRecord) + 1)
             End If
-            _RecordCount = 0
             ' Slot 0 is copied from _SearchData, so ProcessVendorSearch must have loaded the
             ' vendor record first, or this entry comes out blank. AddrNumber "00" tags it as the
             ' remit address from the main record.
